@@ -79,7 +79,7 @@ Public Class PlaySoundCls
     ''' Errors jump past the assignments, so the function then returns False and the state may be
     ''' left unchanged.
     ''' </summary>
-    Private Function StopPlayLocal() As Boolean
+    Friend Function StopPlayLocal() As Boolean
         On Error GoTo insterror
 
         Dim playResult As Long
