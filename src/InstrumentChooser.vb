@@ -110,7 +110,7 @@ Public Class InstrumentChooser
         InstrCatCnt = Folders.Count
         ReDim InstrCat(InstrCatCnt - 1)
         For i = 0 To Folders.Count - 1
-            SecSplits = Split(Folders.Item(i), "\")
+            SecSplits = Split(Folders.Item(i), IO.Path.DirectorySeparatorChar)
             GrpList(i) = SecSplits(SecSplits.Count - 1)
             InstrCat(i).GrpName = GrpList(i)
             ReDim InstrList(InstrNmList.Count - 1)
@@ -124,20 +124,20 @@ Public Class InstrumentChooser
 
             J = 0
             For InstrIdx = 0 To InstrList.Count - 1
-                SecSplits = Split(InstrList(InstrIdx), "\")
+                SecSplits = Split(InstrList(InstrIdx), IO.Path.DirectorySeparatorChar)
                 ' Image folders are not instruments. J advances only for kept folders, so Instrs
                 ' is filled from index 0 with no gaps.
                 If SecSplits(SecSplits.Count - 1) <> "Images" Then
                     InstrCat(i).Instrs(J).InstrName = SecSplits(SecSplits.Count - 1)
                     ThrSplits = System.IO.Directory.GetFiles(InstrList(InstrIdx), "*.wav")
-                    ' Sounds gets one entry per .wav file; SoundsCnt is stored as that count less
-                    ' one.
-                    InstrCat(i).Instrs(J).SoundsCnt = ThrSplits.Length - 1
+                    ' Sounds gets one entry per .wav file, and SoundsCnt is that count, as the
+                    ' draw loops read it.
+                    InstrCat(i).Instrs(J).SoundsCnt = ThrSplits.Length
                     ReDim InstrCat(i).Instrs(J).Sounds(ThrSplits.Length - 1)
                     Dim Temp() As String
                     Dim FineName As String
                     For k = 0 To ThrSplits.Count - 1
-                        Temp = Split(ThrSplits(k), "\")
+                        Temp = Split(ThrSplits(k), IO.Path.DirectorySeparatorChar)
                         FineName = Temp(Temp.Count - 1)
                         ' The sound name is the text before the first dot: "snare.wav" and
                         ' "snare.v2.wav" both give "snare".
