@@ -35,13 +35,16 @@ Public Module Gui
             End If
         End SyncLock
         Dim Failure As ExceptionDispatchInfo = Nothing
-        Invoker.Invoke(New MethodInvoker(Sub()
-                                             Try
-                                                 Work()
-                                             Catch ex As Exception
-                                                 Failure = ExceptionDispatchInfo.Capture(ex)
-                                             End Try
-                                         End Sub))
+        Dim Done = Invoker.BeginInvoke(New MethodInvoker(Sub()
+                                                             Try
+                                                                 Answers.Clear()
+                                                                 Work()
+                                                                 Assert.Empty(Answers)
+                                                             Catch ex As Exception
+                                                                 Failure = ExceptionDispatchInfo.Capture(ex)
+                                                             End Try
+                                                         End Sub))
+        If Not Done.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("The program did not finish the step: a dialog waits for an answer.")
         If Failure IsNot Nothing Then Failure.Throw()
     End Sub
 
@@ -55,6 +58,19 @@ Public Module Gui
         Answer(Function(F) F.GetType().Name = "MessageBoxForm",
                Sub(F) Buttons(F).First(Function(B) B.Text.Replace("&", "") = ButtonText).PerformClick())
     End Sub
+
+    ''' <summary>The next input box gets this text and OK.</summary>
+    Public Sub AnswerInput(ByVal Text As String)
+        Answer(Function(F) Not F.GetType().Namespace.StartsWith("WelvoFen") AndAlso Boxes(F).Any(),
+               Sub(F)
+                   Boxes(F).First().Text = Text
+                   Buttons(F).First(Function(B) B.Text.Replace("&", "") = "OK").PerformClick()
+               End Sub)
+    End Sub
+
+    Private Function Boxes(ByVal Parent As Control) As IEnumerable(Of TextBox)
+        Return Parent.Controls.OfType(Of TextBox)().Concat(Parent.Controls.Cast(Of Control)().SelectMany(AddressOf Boxes))
+    End Function
 
     Private Function Buttons(ByVal Parent As Control) As IEnumerable(Of Button)
         Return Parent.Controls.OfType(Of Button)().Concat(Parent.Controls.Cast(Of Control)().SelectMany(AddressOf Buttons))

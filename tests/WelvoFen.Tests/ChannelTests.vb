@@ -1,0 +1,101 @@
+Imports WelvoFen
+
+''' <summary>The channel panel and the piano roll of the selected beat track, through their own handlers.</summary>
+Public Class ChannelTests
+    Private ReadOnly Property Chn As ChannelFrm
+        Get
+            Return Global.WelvoFen.My.MyProject.Forms.ChannelFrm
+        End Get
+    End Property
+
+    Private ReadOnly Property Pno As Piano
+        Get
+            Return Global.WelvoFen.My.MyProject.Forms.Piano
+        End Get
+    End Property
+
+    Private Sub NewBeatTrack()
+        Gui.NewSong()
+        Gui.Click(Global.WelvoFen.My.MyProject.Forms.TrackFrm.AddTrkBtn)
+    End Sub
+
+    <Fact>
+    Public Sub ChannelsAreAddedActivatedAndDeletedAndAThirdIsRefusedWhileUnlicensed()
+        Gui.Run(Sub()
+                    NewBeatTrack()
+                    Gui.Click(Chn.AddChnlBtn)
+                    Assert.Equal(2, EngineTests.Out(113))
+                    Assert.Equal(1, EngineTests.Out(114))
+                    Gui.AnswerMessage("OK")
+                    Gui.Click(Chn.AddChnlBtn)
+                    Gui.Settle()
+                    Assert.Equal(2, EngineTests.Out(113))
+
+                    Gui.Mouse(Chn.ChannelPic, "Down", 3, 20)
+                    Assert.Equal(0, EngineTests.Out(114))
+                    Gui.Click(Chn.PlyCurChnlBtn)
+
+                    Gui.Mouse(Chn.ChannelPic, "Move", 15, Pno.PitchMapPnl.Height + 15)
+                    Assert.True(Chn.DelChnlBtn.Visible)
+                    Assert.Equal(1, Chn.DelChnlBtn.Tag)
+                    Gui.Click(Chn.DelChnlBtn)
+                    Assert.Equal(1, EngineTests.Out(113))
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StepsBoxSetsStepsAndOthersTakesOnlyAPositiveNumberUpTo64()
+        Gui.Run(Sub()
+                    NewBeatTrack()
+                    Chn.BeatsCntCmbo.SelectedItem = "16"
+                    Assert.Equal(16, EngineTests.Out(120, -1))
+                    Gui.AnswerInput("100")
+                    Chn.BeatsCntCmbo.SelectedItem = "Others"
+                    Assert.Equal(64, EngineTests.Out(120, -1))
+                    For Each Answer As String In {"abc", "", "0"}
+                        Chn.BeatsCntCmbo.SelectedItem = "32"
+                        Gui.AnswerInput(Answer)
+                        Chn.BeatsCntCmbo.SelectedItem = "Others"
+                        Assert.Equal(32, EngineTests.Out(120, -1))
+                    Next
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PianoRollPlacesLengthensPinsDeletesNotesAndScrollsTheKeyboard()
+        Gui.Run(Sub()
+                    NewBeatTrack()
+                    Dim High, Low As Integer
+                    Pno.GetYusingKeyNo(10, High)
+                    Pno.GetYusingKeyNo(5, Low)
+                    Assert.InRange(High, 0, Low - 1)
+                    For Each Note As Point In {New Point(0, High), New Point(1, High), New Point(2, Low), New Point(3, Low)}
+                        Gui.Mouse(Pno.PitchMapPic, "Click", Note.X * 38 + 5, Note.Y + 2)
+                    Next
+                    Gui.Mouse(Pno.KeyBoardPic, "Down", 5, High + 2)
+
+                    Gui.Mouse(Pno.PitchMapPic, "Move", 10, High + 2)
+                    Assert.Equal(0, Pno.DurationPic.Tag)
+                    Gui.Mouse(Pno.DurationPic, "Down", Pno.DurationPic.Width - 5, 3)
+                    Gui.Mouse(Pno.DurationPic, "Move", 76, 3)
+                    Gui.Mouse(Pno.DurationPic, "Up", 76, 3)
+
+                    Gui.Mouse(Pno.PitchMapPic, "Move", 38 + 30, High + 2)
+                    Gui.Click(Pno.PinBtn)
+                    Gui.Mouse(Pno.PitchMapPic, "Move", 2 * 38 + 10, Low + 2)
+                    Gui.Click(Pno.DelBtn)
+
+                    Dim Count As Integer
+                    Dim Notes(3) As FmBeatSimpleTyp
+                    CallObject(104, 4, Count, 4 * Len(Notes(0)), Notes(0))
+                    Assert.Equal(3, Count)
+                    Assert.Equal({"10@0x26p0", "10@16x16p1", "5@48x16p0"},
+                                 Notes.Take(3).Select(Function(N) N.Key & "@" & N.Position & "x" & N.NoteLength & "p" & N.Pined))
+
+                    Gui.Click(Pno.MovUpBtn)
+                    Assert.Equal(-118, EngineTests.Out(116))
+                    Gui.Click(Pno.MovDwnBtn)
+                    Assert.Equal(-222, EngineTests.Out(116))
+                End Sub)
+    End Sub
+End Class
