@@ -424,7 +424,9 @@ Public Class InstrumentChooser
         Select Case ItemType
             Case 1
                 CategoryChoosen = ItemNo
+                ' Any category click closes the open instrument, so the next instrument click opens.
                 InstrumentChoosen = -1
+                PrevInstrumentChoosen = -10
                 ' Clicking the open category again closes it. PrevCategoryChoosen then becomes -1,
                 ' so the next click opens it.
                 If CategoryChoosen = PrevCategoryChoosen Then

@@ -123,3 +123,32 @@ Public Class EngineTests
         Assert.Equal(1, Out(113))
     End Sub
 End Class
+
+''' <summary>What the instrument chooser's calls rest on: the WAVE header copy and the names of a channel's sound.</summary>
+Public Class InstrumentEngineTests
+    <Fact>
+    Public Sub HeaderCopyFillsWaveFormatExFromTheFmtBody()
+        Dim Bytes As Byte() = File.ReadAllBytes(Path.Combine(Gui.InstrumentsFolder, "Drums", "Kick", "Kick.wav"))
+        Dim Format As WaveFormatEx
+        Assert.Equal(1, CallObject(3, 4, 24, Bytes.Length, Bytes(20), 24, Format))
+        Assert.Equal({1, 22050, 16, Bytes.Length - 44}, {Format.Channels, Format.SamplesPerSec, Format.BitsPerSample, Format.DataSz})
+    End Sub
+
+    <Fact>
+    Public Sub NamesSentWithCode1ComeBackWithCode2AndCode5LoadsTheSound()
+        CallObject(202)
+        CallObject(204, 4, 0)
+        Dim Folder As Short() = Gui.InstrumentsFolder.Select(Function(Ch) CShort(AscW(Ch))).ToArray()
+        CallObject(4, 4, Folder.Length, Folder.Length * 2, Folder(0))
+        Dim Group As Short() = {AscW("S"), AscW("y"), AscW("n"), AscW("t"), AscW("h")}
+        Dim Instrument As Short() = {AscW("L"), AscW("e"), AscW("a"), AscW("d")}
+        Dim Sound As Short() = {AscW("S"), AscW("i"), AscW("n"), AscW("e")}
+        Assert.Equal(1, CallObject(1, 4, 5, 4, 4, 4, 4, 10, Group(0), 8, Instrument(0), 8, Sound(0)))
+        Assert.Equal(1, CallObject(5))
+        Assert.Equal(22050 \ 4, CurrentSong.Tracks(0).Channels(0).Sound.Left.Length)
+        Dim G As String = "", I As String = "", S As String = ""
+        GetCurCtgInstrSndNames(G, I, S)
+        Assert.Equal("Synth/Lead/Sine", G & "/" & I & "/" & S)
+        CallObject(202)
+    End Sub
+End Class
