@@ -165,9 +165,16 @@ Module MainModule
         MainFrm.TopPnl.BringToFront()
     End Sub
 
-    ''' <summary>Opens an address with the desktop's browser or mail program.</summary>
+    ''' <summary>
+    ''' Opens an address with the desktop's browser or mail program: the shell's own on Windows,
+    ''' xdg-open elsewhere, since Mono's shell start finds no opener for an address.
+    ''' </summary>
     Public Sub OpenWebPage(ByVal Url As String)
-        Process.Start(Url)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start(New ProcessStartInfo("xdg-open", """" & Url & """") With {.UseShellExecute = False})
+        Else
+            Process.Start(Url)
+        End If
     End Sub
 
 End Module
