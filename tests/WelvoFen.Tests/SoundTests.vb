@@ -52,7 +52,7 @@ Public Class MixTests
         CallObject(103, 4, 0, 4, 8)
         CallObject(103, 4, 12, 4, 64)
         CallObject(103, 4, 0, 4, 8 * 16)
-        Dim Left(), Right() As Single
+        Dim Left() As Single = Nothing, Right() As Single = Nothing
         Render(Left, Right)
         Dim StepFrames As Double = StepSeconds * OutRate
         Dim At = Function(Steps As Double) CInt(Math.Round(Steps * StepFrames))
@@ -68,7 +68,7 @@ Public Class MixTests
         CallObject(109, 4, 0, 4, 1)
         Track.Channels(0).Sound.Left = Enumerable.Repeat(1000.0F, 5000).ToArray()
         Track.Channels(0).Sound.Right = Track.Channels(0).Sound.Left
-        Dim Left(), Right() As Single
+        Dim Left() As Single = Nothing, Right() As Single = Nothing
         Render(Left, Right)
         Assert.Equal("0+" & CInt(Math.Round(StepSeconds / 16 * OutRate)), Sounding(Left))
     End Sub
@@ -77,7 +77,7 @@ Public Class MixTests
     Public Sub VolumePanAndOffApplyToTheTrack()
         CallObject(208, 4, 0, 4, 0, 4, 8)
         CallObject(103, 4, 0, 4, 0)
-        Dim Left(), Right() As Single
+        Dim Left() As Single = Nothing, Right() As Single = Nothing
         CallObject(219, 4, 0, 4, 200)
         Render(Left, Right)
         Assert.Equal({2000.0F, 2000.0F}, {Left(10), Right(10)})
