@@ -108,9 +108,7 @@ Public Module Gui
         Dim Forms = Global.WelvoFen.My.MyProject.Forms
         If StartTrackCount = -1 Then
             Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\WelvoFen").SetValue("InstrumentsPath", InstrumentsFolder)
-            Answer(Function(F) TypeOf F Is LicenseCheckFrm, Sub(F) F.Close())
-            Answer(Function(F) TypeOf F Is LicenseActivateFrm, Sub(F) Click(DirectCast(F, LicenseActivateFrm).PrireDex1))
-            Answer(Function(F) TypeOf F Is LicenseCheckFrm, Sub(F) F.Close())
+            PassLicenceDialogs()
             Forms.MainFrm.Show()
             Settle()
             StartLicensing = LicensingIsSucessful
@@ -118,6 +116,13 @@ Public Module Gui
         End If
         Return Forms.MainFrm
     End Function
+
+    ''' <summary>Answers a start's dialogs as a user would: close the check dialog, choose Free Trail, close the check dialog.</summary>
+    Public Sub PassLicenceDialogs()
+        Answer(Function(F) TypeOf F Is LicenseCheckFrm, Sub(F) F.Close())
+        Answer(Function(F) TypeOf F Is LicenseActivateFrm, Sub(F) Click(DirectCast(F, LicenseActivateFrm).PrireDex1))
+        Answer(Function(F) TypeOf F Is LicenseCheckFrm, Sub(F) F.Close())
+    End Sub
 
     ''' <summary>Starts from an empty song, as New does without saving.</summary>
     Public Sub NewSong()

@@ -115,9 +115,7 @@ Public Class ProjectTests
                     Assert.StartsWith(Main.WindowState.ToString(), Saved)
 
                     BeatStudioRegKey.SetValue("WinState", "Normal,10,20,800,600")
-                    Gui.Answer(Function(F) TypeOf F Is LicenseCheckFrm, Sub(F) F.Close())
-                    Gui.Answer(Function(F) TypeOf F Is LicenseActivateFrm, Sub(F) Gui.Click(DirectCast(F, LicenseActivateFrm).PrireDex1))
-                    Gui.Answer(Function(F) TypeOf F Is LicenseCheckFrm, Sub(F) F.Close())
+                    Gui.PassLicenceDialogs()
                     Using NextStart As New MainFrm()
                         Assert.Equal(New Rectangle(10, 20, 800, 600), NextStart.Bounds)
                     End Using
