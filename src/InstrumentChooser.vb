@@ -431,8 +431,6 @@ Public Class InstrumentChooser
                 ' so the next click opens it.
                 If CategoryChoosen = PrevCategoryChoosen Then
                     CategoryChoosen = -1
-                    InstrumentChoosen = -1
-                    PrevInstrumentChoosen = -10
                 End If
                 InstrPicTopPos = 0
                 Dummy_Draw()
