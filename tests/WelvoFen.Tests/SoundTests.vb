@@ -145,6 +145,10 @@ Public Class SoundTests
                     Duration.SelDurLst.SelectedIndex = 1
                     Gui.Click(Duration.OkBtn)
                     Assert.Equal(320, EngineTests.Out(207))
+                    Gui.Click(Global.WelvoFen.My.MyProject.Forms.TrackFrm.AddTrkBtn)
+                    CurrentSong.Tracks(0).Channels(0).Sound = New SongEngine.SoundData With {.Rate = OutRate, .Left = {500, 500}, .Right = {500, 500}}
+                    CallObject(103, 4, 0, 4, 0)
+                    CallObject(208, 4, 0, 4, 4, 4, 8)
 
                     Dim FileName As String = Path.Combine(Path.GetTempPath(), "welvofen-export.wav")
                     Main.ExportWav.FileName = FileName
@@ -152,6 +156,7 @@ Public Class SoundTests
                     Dim Sound As SongEngine.SoundData = ReadWave(File.ReadAllBytes(FileName))
                     Assert.Equal(CInt(320 * StepSeconds * OutRate), Sound.Left.Length)
                     Assert.Equal(OutRate, Sound.Rate)
+                    Assert.Equal(CInt(Math.Round(4 * StepSeconds * OutRate)) & "+2", MixTests.Sounding(Sound.Left))
                 End Sub)
     End Sub
 End Class
