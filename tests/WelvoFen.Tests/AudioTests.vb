@@ -76,7 +76,7 @@ Public Class AudioTests
     <Fact>
     Public Sub VolumeButtonsChangeOnlyTheGivenRangeByTheStep()
         CallObject(202)
-        Dim FileName As Short() = MakeWave("welvofen-range.wav", Ramp(100)).Select(Function(C) CShort(AscW(C))).ToArray()
+        Dim FileName As Short() = Gui.Codes(MakeWave("welvofen-range.wav", Ramp(100)))
         Assert.Equal(1, CallObject(224, 4, FileName.Length, FileName.Length * 2, FileName(0)))
         Assert.Equal(1, CallObject(227, 4, 0, 4, 2, 4, 4, 4, 1))
         Dim Lower As Short() = Samples(0)(0)

@@ -14,15 +14,10 @@ Public Class ChannelTests
         End Get
     End Property
 
-    Private Sub NewBeatTrack()
-        Gui.NewSong()
-        Gui.Click(Global.WelvoFen.My.MyProject.Forms.TrackFrm.AddTrkBtn)
-    End Sub
-
     <Fact>
     Public Sub ChannelsAreAddedActivatedAndDeletedAndAThirdIsRefusedWhileUnlicensed()
         Gui.Run(Sub()
-                    NewBeatTrack()
+                    Gui.NewBeatTrack()
                     Gui.Click(Chn.AddChnlBtn)
                     Assert.Equal(2, EngineTests.Out(113))
                     Assert.Equal(1, EngineTests.Out(114))
@@ -46,7 +41,7 @@ Public Class ChannelTests
     <Fact>
     Public Sub StepsBoxSetsStepsAndOthersTakesOnlyAPositiveNumberUpTo64()
         Gui.Run(Sub()
-                    NewBeatTrack()
+                    Gui.NewBeatTrack()
                     Chn.BeatsCntCmbo.SelectedItem = "16"
                     Assert.Equal(16, EngineTests.Out(120, -1))
                     Gui.AnswerInput("100")
@@ -64,7 +59,7 @@ Public Class ChannelTests
     <Fact>
     Public Sub PianoRollPlacesLengthensPinsDeletesNotesAndScrollsTheKeyboard()
         Gui.Run(Sub()
-                    NewBeatTrack()
+                    Gui.NewBeatTrack()
                     Dim High, Low As Integer
                     Pno.GetYusingKeyNo(10, High)
                     Pno.GetYusingKeyNo(5, Low)

@@ -138,7 +138,7 @@ Public Class InstrumentEngineTests
     Public Sub NamesSentWithCode1ComeBackWithCode2AndCode5LoadsTheSound()
         CallObject(202)
         CallObject(204, 4, 0)
-        Dim Folder As Short() = Gui.InstrumentsFolder.Select(Function(Ch) CShort(AscW(Ch))).ToArray()
+        Dim Folder As Short() = Gui.Codes(Gui.InstrumentsFolder)
         CallObject(4, 4, Folder.Length, Folder.Length * 2, Folder(0))
         Dim Group As Short() = {AscW("S"), AscW("y"), AscW("n"), AscW("t"), AscW("h")}
         Dim Instrument As Short() = {AscW("L"), AscW("e"), AscW("a"), AscW("d")}

@@ -132,6 +132,17 @@ Public Module Gui
         Settle(100)
     End Sub
 
+    ''' <summary>An empty song with one new beat track, added with Add Track.</summary>
+    Public Sub NewBeatTrack()
+        NewSong()
+        Click(Global.WelvoFen.My.MyProject.Forms.TrackFrm.AddTrkBtn)
+    End Sub
+
+    ''' <summary>Text as the 16-bit character codes the forms pass to CallObject.</summary>
+    Public Function Codes(ByVal Text As String) As Short()
+        Return Text.Select(Function(C) CShort(AscW(C))).ToArray()
+    End Function
+
     ''' <summary>Raises a control's protected On… method, as the user's action would.</summary>
     Public Sub Raise(ByVal Target As Object, ByVal Method As String, ByVal Args As EventArgs)
         Target.GetType().GetMethod(Method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public,

@@ -48,8 +48,7 @@ Public Class InstrumentTests
     <Fact>
     Public Sub EachChannelGetsTheSoundClickedAndTheBoxShowsTheActiveOne()
         Gui.Run(Sub()
-                    Gui.NewSong()
-                    Gui.Click(Global.WelvoFen.My.MyProject.Forms.TrackFrm.AddTrkBtn)
+                    Gui.NewBeatTrack()
                     Assert.Equal("//", Names())
                     Choose("Drums", "Snare", "Rim")
                     Assert.Equal("Drums/Snare/Rim", Names())

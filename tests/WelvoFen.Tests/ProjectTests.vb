@@ -17,10 +17,6 @@ Public Class ProjectTests
         Return Text.ToString()
     End Function
 
-    Private Shared Function Codes(ByVal Text As String) As Short()
-        Return Text.Select(Function(C) CShort(AscW(C))).ToArray()
-    End Function
-
     <Fact>
     Public Sub ASongOfEveryKindOfPartComesBackEqualAfterSaveAndOpen()
         Dim WasUnlicensed As Boolean = Unlicensed
@@ -33,9 +29,9 @@ Public Class ProjectTests
         CallObject(208, 4, 0, 4, 4, 4, 16)
         CallObject(208, 4, 0, 4, 40, 4, 16)
         CallObject(101)
-        Dim Folder As Short() = Codes(Gui.InstrumentsFolder)
+        Dim Folder As Short() = Gui.Codes(Gui.InstrumentsFolder)
         CallObject(4, 4, Folder.Length, Folder.Length * 2, Folder(0))
-        Dim G As Short() = Codes("Drums"), I As Short() = Codes("Kick"), S As Short() = Codes("Kick")
+        Dim G As Short() = Gui.Codes("Drums"), I As Short() = Gui.Codes("Kick"), S As Short() = Gui.Codes("Kick")
         CallObject(1, 4, G.Length, 4, I.Length, 4, S.Length, G.Length * 2, G(0), I.Length * 2, I(0), S.Length * 2, S(0))
         CallObject(5)
         CallObject(103, 4, 3, 4, 16)
@@ -43,7 +39,7 @@ Public Class ProjectTests
         CallObject(109, 4, 1, 4, 30)
         CallObject(107, 4, 0)
         CallObject(115, 4, -118)
-        Dim Wave As Short() = Codes(AudioTests.MakeWave("welvofen-song.wav", AudioTests.Ramp(10), AudioTests.Ramp(20)))
+        Dim Wave As Short() = Gui.Codes(AudioTests.MakeWave("welvofen-song.wav", AudioTests.Ramp(10), AudioTests.Ramp(20)))
         CallObject(224, 4, Wave.Length, Wave.Length * 2, Wave(0))
         CallObject(227, 4, 1, 4, 0, 4, 100, 4, 0)
         CallObject(217, 4, 1)
@@ -52,7 +48,7 @@ Public Class ProjectTests
         CallObject(205, 4, 0)
         Dim Before As String = Describe(CurrentSong)
 
-        Dim FileName As Short() = Codes(Path.Combine(Path.GetTempPath(), "welvofen-round.Bsp"))
+        Dim FileName As Short() = Gui.Codes(Path.Combine(Path.GetTempPath(), "welvofen-round.Bsp"))
         Assert.Equal(1, CallObject(300, 4, FileName.Length, FileName.Length * 2, FileName(0)))
         CallObject(202)
         Assert.Equal(1, CallObject(301, 4, FileName.Length, FileName.Length * 2, FileName(0)))
@@ -76,9 +72,7 @@ Public Class ProjectTests
     Public Sub NewSavesWhenAskedSaveUsesTheRememberedNameAndOpenBringsTheSongBack()
         Gui.Run(Sub()
                     Dim Main As MainFrm = Gui.MainWindow()
-                    Gui.NewSong()
-                    Dim Forms = Global.WelvoFen.My.MyProject.Forms
-                    Gui.Click(Forms.TrackFrm.AddTrkBtn)
+                    Gui.NewBeatTrack()
                     CallObject(208, 4, 0, 4, 12, 4, 8)
                     Dim FileName As String = Path.Combine(Path.GetTempPath(), "welvofen-new.Bsp")
                     File.Delete(FileName)

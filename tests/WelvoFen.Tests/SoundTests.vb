@@ -116,9 +116,8 @@ Public Class SoundTests
     Public Sub EachPlayButtonPlaysAndStopStops()
         Gui.Run(Sub()
                     Dim Main As MainFrm = Gui.MainWindow()
-                    Gui.NewSong()
+                    Gui.NewBeatTrack()
                     Dim Forms = Global.WelvoFen.My.MyProject.Forms
-                    Gui.Click(Forms.TrackFrm.AddTrkBtn)
                     CurrentSong.Tracks(0).Channels(0).Sound = New SongEngine.SoundData With {.Rate = 8000, .Left = {0, 1000, 0}, .Right = {0, 1000, 0}}
                     CallObject(103, 4, 0, 4, 0)
                     For Each Play As Action In {Sub() Gui.Click(Main.PlySngBtn), Sub() Gui.Click(Forms.ChannelFrm.PlayPtn),
