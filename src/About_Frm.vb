@@ -19,9 +19,9 @@ Public Class About_Frm
       Case 1
         url = "http://www.ixbelio.example/#kidscompos"
       Case 2
-        url = "http://www.ixbelio.example/support.htm#kidscompos"
-      Case 3
         url = "http://www.ixbelio.example/order.htm#kidscompos"
+      Case 3
+        url = "http://www.ixbelio.example/support.htm#kidscompos"
       Case 4
         url = "mailto:support@ixbelio.example?subject=IxbeLio Kids Composer Question"
     End Select

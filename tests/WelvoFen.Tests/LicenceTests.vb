@@ -41,15 +41,16 @@ Public Class LicenceTests
                     Gui.MainWindow()
                     Dim About As About_Frm = Global.WelvoFen.My.MyProject.Forms.About_Frm
                     For Each Link As LinkLabel In {About.WebsiteLinkLbl1, About.WebsiteLinkLbl2, About.WebsiteLinkLbl3, About.WebsiteLinkLbl4}
+                        Dim Before As Integer = If(File.Exists(Log), File.ReadAllLines(Log).Length, 0)
                         Gui.Raise(Link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Link.Links(0)))
+                        For Wait As Integer = 1 To 100
+                            If File.Exists(Log) AndAlso File.ReadAllLines(Log).Length > Before Then Exit For
+                            Thread.Sleep(50)
+                        Next
                     Next
                 End Sub)
-        For Wait As Integer = 1 To 100
-            If File.Exists(Log) AndAlso File.ReadAllLines(Log).Length = 4 Then Exit For
-            Thread.Sleep(50)
-        Next
         Assert.Equal({"http://www.ixbelio.example/#kidscompos", "http://www.ixbelio.example/order.htm#kidscompos",
                       "http://www.ixbelio.example/support.htm#kidscompos", "mailto:support@ixbelio.example?subject=IxbeLio Kids Composer Question"},
-                     File.ReadAllLines(Log).OrderBy(Function(L) L, StringComparer.Ordinal))
+                     File.ReadAllLines(Log))
     End Sub
 End Class
