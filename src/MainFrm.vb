@@ -51,13 +51,13 @@ Code1:
         ' 27 is Escape. KeyPreview is on, so the form sees keys before the focused control.
         If e.KeyValue = 27 Then
             InstrumentChooser.PopUpPnl.Hide()
-        ElseIf e.KeyValue = Keys.ControlKey Then
+        ElseIf e.KeyCode = Keys.ControlKey Then
             ControlHeld = True
         End If
     End Sub
 
     Private Sub MainFrm_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
-        If e.KeyValue = Keys.ControlKey Then
+        If e.KeyCode = Keys.ControlKey Then
             ControlHeld = False
         End If
     End Sub

@@ -139,6 +139,31 @@ Public Class TrackTests
     End Sub
 
     <Fact>
+    Public Sub CtrlClickedBlocksDragTogether()
+        Gui.Run(Sub()
+                    Gui.NewBeatTrack()
+                    Dim Top As Integer = RowTop(0)
+                    Gui.Mouse(Trk.TrackPic, "Down", 150, Top + 30)
+                    Trk.TrackDraw()
+                    Gui.Mouse(Trk.TrackPic, "Down", 250, Top + 30)
+                    Dim Main As MainFrm = Gui.MainWindow()
+                    ' A Ctrl press as Mono reports it: the key code with the modifier bit.
+                    Gui.Raise(Main, "OnKeyDown", New KeyEventArgs(Keys.ControlKey Or Keys.Control))
+                    For Each X As Integer In {155, 255}
+                        Gui.Mouse(Trk.TrackPic, "Move", X, Top + 30)
+                        Gui.Mouse(Trk.PtnBlkPic, "Down", 0, 5)
+                        Gui.Mouse(Trk.PtnBlkPic, "Up", 0, 5)
+                    Next
+                    Gui.Raise(Main, "OnKeyUp", New KeyEventArgs(Keys.ControlKey))
+                    Gui.Mouse(Trk.TrackPic, "Move", 155, Top + 30)
+                    Gui.Mouse(Trk.PtnBlkPic, "Down", 0, 5)
+                    Gui.Mouse(Trk.PtnBlkPic, "Move", 20, 5)
+                    Gui.Mouse(Trk.PtnBlkPic, "Up", 5, 5)
+                    Assert.Equal("15+8 35+8", Blocks(0))
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ScrollButtonsKeepTheViewWithinTheSong()
         Gui.Run(Sub()
                     Gui.NewSong()
