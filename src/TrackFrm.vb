@@ -642,13 +642,14 @@ Partial Public Class TrackFrm
             CurrMaxPntr = 32768
             UperShrtMin = 0
 
-            ' The last group is shortened so J stays inside the arrays.
-            If J + SampZm >= LwrShort.Length - 1 Then SampZm = LwrShort.Length - J - 1
+            ' The last group is shortened so J stays inside the arrays; no column is drawn past them.
+            If J >= LwrShort.Length Then Exit For
+            If J + SampZm > LwrShort.Length Then SampZm = LwrShort.Length - J
 
             ' For each group, the loop tracks the smallest and largest absolute sample of each
             ' array. CurrMinPntr and LwrShrtMin hold the smallest and largest for LwrShort, and
             ' CurrMaxPntr and UperShrtMin for UperShort.
-            For Y = 0 To SampZm
+            For Y = 0 To SampZm - 1
                 LwrShrtPntr = LwrShort(J)
                 UperShrtPntr = UperShort(J)
                 If LwrShrtPntr < 0 Then LwrShrtPntr = LwrShrtPntr * -1

@@ -74,6 +74,29 @@ Public Class AudioTests
     End Sub
 
     <Fact>
+    Public Sub TheWaveformEndsWhereTheFileEnds()
+        Gui.Run(Sub()
+                    Gui.NewSong()
+                    Dim Forms = Global.WelvoFen.My.MyProject.Forms
+                    ' Ten samples a column, the last column holding seven: the picture's last column is the file's last.
+                    Dim Count As Integer = Forms.AudioEditor.WavDisplayPic.Width * 10 - 3
+                    Forms.TrackFrm.FileOpenAddAudTrk.FileName = MakeWave("welvofen-end.wav", Ramp(100).Take(Count).ToArray())
+                    Gui.Raise(Forms.TrackFrm.FileOpenAddAudTrk, "OnFileOk", New ComponentModel.CancelEventArgs())
+                    Dim Wave As Bitmap = Forms.AudioEditor.WavDisplayPic.Image
+                    Dim Reach As Integer = 10000 * Wave.Height \ 32768 + 2
+                    Dim Last As Integer = -1
+                    For X As Integer = 0 To Wave.Width - 1
+                        For Y As Integer = 0 To Wave.Height - 1
+                            If Wave.GetPixel(X, Y).A = 0 Then Continue For
+                            Assert.InRange(Y, Wave.Height \ 2 - Reach, Wave.Height \ 2 + Reach)
+                            Last = X
+                        Next
+                    Next
+                    Assert.Equal(Wave.Width - 1, Last)
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub VolumeButtonsChangeOnlyTheGivenRangeByTheStep()
         CallObject(202)
         Dim FileName As Short() = Gui.Codes(MakeWave("welvofen-range.wav", Ramp(100)))
