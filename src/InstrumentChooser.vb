@@ -605,6 +605,9 @@ Public Class InstrumentChooser
         SoundChoosen = -1
         InstrPicTopPos = 0
         GetCurCtgInstrSndIndex(CategoryChoosen, InstrumentChoosen, SoundChoosen)
+        ' The toggles compare against what the pop-up now shows, not what the last one left.
+        PrevCategoryChoosen = CategoryChoosen
+        PrevInstrumentChoosen = InstrumentChoosen
         ' Adds up the tops of the containers between this panel and the main form. If the pop-up
         ' would run past MainFrm's height it is moved up: a top of 600, a height of 540 and a
         ' 1000-high form give 460. There is no matching clamp at the top.

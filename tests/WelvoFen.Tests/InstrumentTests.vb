@@ -46,6 +46,31 @@ Public Class InstrumentTests
     End Sub
 
     <Fact>
+    Public Sub TheFirstClickAfterThePopUpReopensOpensWhatItNames()
+        Gui.Run(Sub()
+                    Gui.NewBeatTrack()
+                    Dim Drums As Integer = Array.FindIndex(Chooser.InstrCat, Function(G) G.GrpName = "Drums")
+                    Dim First As Integer = Drums * Chooser.CategoryImg.Height + Chooser.CatgTopPic.Height + 5
+                    Choose("Drums", Chooser.InstrCat(Drums).Instrs(1).InstrName, Chooser.InstrCat(Drums).Instrs(1).Sounds(0))
+                    Gui.Click(Global.WelvoFen.My.MyProject.Forms.ChannelFrm.AddChnlBtn)
+                    ' The new channel's pop-up shows nothing: Drums, clicked in the last pop-up, opens on one click.
+                    Gui.Mouse(Chooser.InstrumentChoosenPic, "Down", 5, 5)
+                    Gui.Mouse(Chooser.PopUpInstrPic, "Down", 50, Drums * Chooser.CategoryImg.Height + 5)
+                    Assert.Equal(Drums, Chooser.CategoryChoosen)
+                    Gui.Mouse(Chooser.PopUpInstrPic, "Down", 50, First)
+                    Gui.Raise(Gui.MainWindow(), "OnKeyDown", New KeyEventArgs(Keys.Escape))
+                    ' The first channel's pop-up shows Drums and its second instrument: the first opens on one click, and a second closes it.
+                    CallObject(111, 4, 0)
+                    Gui.Mouse(Chooser.InstrumentChoosenPic, "Down", 5, 5)
+                    Gui.Mouse(Chooser.PopUpInstrPic, "Down", 50, First)
+                    Assert.Equal(0, Chooser.InstrumentChoosen)
+                    Gui.Mouse(Chooser.PopUpInstrPic, "Down", 50, First)
+                    Assert.Equal(-1, Chooser.InstrumentChoosen)
+                    Chooser.PopUpPnl.Hide()
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EachChannelGetsTheSoundClickedAndTheBoxShowsTheActiveOne()
         Gui.Run(Sub()
                     Gui.NewBeatTrack()
