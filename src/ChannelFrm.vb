@@ -42,6 +42,9 @@ Public Class ChannelFrm
         ' ChannelPic coordinates.
         Piano.PitchMapPnl.Parent = ChannelPic
         InstrumentChooser.InstrumentChoosenPnl.Parent = ChannelPic
+        ' The properties panel goes in behind the box at its left edge, before DrawChannels reads its Left.
+        CurChnlPrptyPnl.Parent = ChannelPic
+        CurChnlPrptyPnl.Left = 0
 
     End Sub
     Public Sub ResizeChnlImg()

@@ -207,7 +207,9 @@ Code0:
         ' A saved "Maximized,..." also matches here, so only a non-maximized saved state restores
         ' bounds.
         If Not (str2(0) = "Maximized") And Not str2(0) = "" Then
-            ' Val returns Double; the values are narrowed to Integer pixels.
+            ' Val returns Double; the values are narrowed to Integer pixels. A manual start
+            ' position keeps the system from placing the window itself.
+            Me.StartPosition = FormStartPosition.Manual
             Me.Location = New Point(Val(str2(1)), Val(str2(2)))
             Me.Size = New Size(Val(str2(3)), Val(str2(4)))
         Else

@@ -14,6 +14,8 @@ Public Module Gui
     ''' <summary>The song's track count and LicensingIsSucessful seen as the main window first opened.</summary>
     Public StartTrackCount As Integer = -1
     Public StartLicensing As Integer = -1
+    ''' <summary>The channel panel's properties panel as the start left it: its parent and left edge.</summary>
+    Public StartPropertiesPanel As (Parent As Control, Left As Integer)
 
     Public Sub Run(ByVal Work As Action)
         SyncLock Answers
@@ -112,6 +114,7 @@ Public Module Gui
             Forms.MainFrm.Show()
             Settle()
             StartLicensing = LicensingIsSucessful
+            StartPropertiesPanel = (Forms.ChannelFrm.CurChnlPrptyPnl.Parent, Forms.ChannelFrm.CurChnlPrptyPnl.Left)
             CallObject(201, 4, StartTrackCount)
         End If
         Return Forms.MainFrm

@@ -98,6 +98,27 @@ Public Class ProjectTests
     End Sub
 
     <Fact>
+    Public Sub AnOpenedProjectDrawsItsChannelPanelAsOneBuiltByHand()
+        Gui.Run(Sub()
+                    Dim Forms = Global.WelvoFen.My.MyProject.Forms
+                    Dim Main As MainFrm = Gui.MainWindow()
+                    ' From the start, the properties panel sits at the channel picture's left edge, behind the instrument box.
+                    Assert.Same(Forms.ChannelFrm.ChannelPic, Gui.StartPropertiesPanel.Parent)
+                    Assert.Equal(0, Gui.StartPropertiesPanel.Left)
+                    Gui.NewBeatTrack()
+                    Dim FileName As String = Path.Combine(Path.GetTempPath(), "welvofen-beat.Bsp")
+                    Dim Codes As Short() = Gui.Codes(FileName)
+                    CallObject(300, 4, Codes.Length, Codes.Length * 2, Codes(0))
+                    Gui.NewSong()
+                    Main.OpenProjectDlg.FileName = FileName
+                    Gui.Raise(Main.OpenProjectDlg, "OnFileOk", New ComponentModel.CancelEventArgs())
+                    Assert.Equal(Forms.ChannelFrm.CurChnlPrptyPnl.Right, Forms.Piano.PitchMapPnl.Left)
+                    Dim Order = Forms.ChannelFrm.ChannelPic.Controls
+                    Assert.InRange(Order.GetChildIndex(Forms.InstrumentChooser.InstrumentChoosenPnl), 0, Order.GetChildIndex(Forms.ChannelFrm.CurChnlPrptyPnl) - 1)
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CancelOnTheClosePromptKeepsTheWindowAndTheNextStartRestoresItsBounds()
         Gui.Run(Sub()
                     Dim Main As MainFrm = Gui.MainWindow()
@@ -111,6 +132,8 @@ Public Class ProjectTests
                     BeatStudioRegKey.SetValue("WinState", "Normal,10,20,800,600")
                     Gui.PassLicenceDialogs()
                     Using NextStart As New MainFrm()
+                        ' Making the window is where the system would place it itself.
+                        Dim Made As IntPtr = NextStart.Handle
                         Assert.Equal(New Rectangle(10, 20, 800, 600), NextStart.Bounds)
                     End Using
                     BeatStudioRegKey.SetValue("WinState", Saved)
