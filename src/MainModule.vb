@@ -96,7 +96,7 @@ Module MainModule
     ''' <summary>
     ''' The size of the channel panel: a strip of 35 pixels a channel, the open piano roll beside
     ''' the active one, and the add button's row above and below. Wide enough for the selected
-    ''' track's steps, within the main window.
+    ''' track's steps, within the track area that holds it, right of the track controls.
     ''' </summary>
     Public Sub CalculateChnlPnlWdHt(ByRef Wd As Integer, ByRef Ht As Integer)
         Dim ChnlCnt As Integer
@@ -105,7 +105,7 @@ Module MainModule
         If CallObject(120, Len(-1), -1, Len(Steps), Steps) <> 1 Then Steps = 8
         Ht = ChannelFrm.AddChnlBtn.Height * 2 + 15 + ChnlCnt * 35 + Piano.PitchMapPnl.Height - 30
         Wd = ChannelFrm.CurChnlPrptyPnl.Width + Piano.KeyBrdPnl.Width + Steps * 38 + 45
-        If Wd > MainFrm.Width - TrackFrm.TrkLeftSpace - 90 Then Wd = MainFrm.Width - TrackFrm.TrkLeftSpace - 90
+        If Wd > TrackFrm.TrackPic.Width - TrackFrm.TrkLeftSpace Then Wd = TrackFrm.TrackPic.Width - TrackFrm.TrkLeftSpace
     End Sub
 
     ''' <summary>

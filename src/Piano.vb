@@ -97,6 +97,9 @@ Public Class Piano
         End If
         PitchMapPic.Width = PitchMapPnl.Width - (KeyBrdPnl.Width + 5)
         ScrlRight.Left = PitchMapPnl.Width - ScrlRight.Width - 10
+        ' Each arrow shows while steps lie beyond its edge, by the bounds their handlers keep.
+        ScrlRight.Visible = StepDrawStartNo > PitchMapPnl.Width - KeyBrdPnl.Width - (TotalBeats * 38)
+        ScrlLft.Visible = StepDrawStartNo < 0
         BeatNumPic.Width = PitchMapPic.Width
 
         ' The bitmaps are rebuilt because the picture sizes may have changed. PitchMapPicGph is
@@ -622,10 +625,11 @@ Public Class Piano
         Dim KnumTyp, KNum As Integer
 
 
-        ' The rightmost 16 pixels are the resize handle. A press elsewhere on the bar sends a key
-        ' number to call 110, the same call KeyBoardPic_MouseDown uses.
+        ' The rightmost 16 pixels are the resize handle. A press elsewhere on the bar sends the
+        ' note's key to call 110, the same call KeyBoardPic_MouseDown uses: the keyboard's left
+        ' slice at the bar's middle row, since the bar is drawn at its key's slice.
         If Not e.X >= DurationPic.Width - 16 Then
-            Call GetKeyTypeNdNum(e.X, e.Y, KnumTyp, KNum)
+            Call GetKeyTypeNdNum(0, DurationPic.Top + DurationPic.Height \ 2, KnumTyp, KNum)
             Call CallObject(110, Len(KNum), KNum)
         Else
             DurPicMouseDwn = True

@@ -540,9 +540,9 @@ Partial Public Class TrackFrm
                 ChannelFrm.BeatsCntCmbo.Text = SelBeatsCnt
                 ChannelFrm.ChannelPanel.Top = TrkTop + TrackHt
                 ChannelFrm.ChannelPanel.Left = VolPnlWd
+                StepDrawStartNo = 0
                 ChannelFrm.DrawChannels()
                 InstrumentChooser.DrawInstrumentChoosen()
-                StepDrawStartNo = 0
                 CalculateChnlPnlWdHt(ChnlPnlWd, VertOffset)
             ElseIf TrkNo = TrkNoSelected And TrkType = 1 Then
                 AudioEditor.PlayAudioBtn.Tag = TrkNo

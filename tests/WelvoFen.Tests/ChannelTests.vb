@@ -93,4 +93,54 @@ Public Class ChannelTests
                     Assert.Equal(-222, EngineTests.Out(116))
                 End Sub)
     End Sub
+    <Fact>
+    Public Sub WithManyStepsTheArrowsScrollTheGridToTheLastStepAndBack()
+        Gui.Run(Sub()
+                    Gui.NewBeatTrack()
+                    For Each Steps As String In {"16", "64"}
+                        ' A new step count draws the grid from its first step.
+                        Chn.BeatsCntCmbo.SelectedItem = Steps
+                        ' The channel panel ends within the track area that shows it.
+                        Assert.InRange(Chn.ChannelPanel.Right, 0, Global.WelvoFen.My.MyProject.Forms.TrackFrm.TrackPic.Width)
+                        Assert.True(Pno.ScrlRight.Visible)
+                        Assert.False(Pno.ScrlLft.Visible)
+                        For Clicks As Integer = 1 To 64
+                            If Pno.ScrlRight.Visible Then Gui.Click(Pno.ScrlRight)
+                        Next
+                        Assert.False(Pno.ScrlRight.Visible)
+                    Next
+                    Dim Row As Integer
+                    Pno.GetYusingKeyNo(10, Row)
+                    Gui.Mouse(Pno.PitchMapPic, "Click", Pno.PitchMapPic.Width - 30, Row + 2)
+                    Dim Count As Integer
+                    Dim Notes(0) As FmBeatSimpleTyp
+                    CallObject(104, 4, Count, 4 * Len(Notes(0)), Notes(0))
+                    Assert.Equal("1:10@1008", Count & ":" & Notes(0).Key & "@" & Notes(0).Position)
+                    For Clicks As Integer = 1 To 64
+                        If Pno.ScrlLft.Visible Then Gui.Click(Pno.ScrlLft)
+                    Next
+                    Assert.Equal(0, StepDrawStartNo)
+                    Assert.True(Pno.ScrlRight.Visible And Not Pno.ScrlLft.Visible)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AClickOnANoteSoundsItsOwnKey()
+        Gui.Run(Sub()
+                    Gui.NewBeatTrack()
+                    Dim Flat As Single() = Enumerable.Repeat(1000.0F, 1000).ToArray()
+                    CurrentSong.Tracks(0).Channels(0).Sound = New SongEngine.SoundData With {.Rate = OutRate, .Left = Flat, .Right = Flat}
+                    Dim Player As PlaySoundCls = GetType(SongEngine).GetField("Player", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+                    For Each Key As Integer In {10, 5}
+                        Dim Row As Integer
+                        Pno.GetYusingKeyNo(Key, Row)
+                        Gui.Mouse(Pno.PitchMapPic, "Click", Key * 38 + 5, Row + 2)
+                        Gui.Mouse(Pno.PitchMapPic, "Move", Key * 38 + 10, Row + 2)
+                        Gui.Mouse(Pno.DurationPic, "Down", 5, 3)
+                        Dim Heard As Integer = Player.PlayingWaveINos
+                        CallObject(110, 4, Key)
+                        Assert.Equal(Player.PlayingWaveINos, Heard)
+                    Next
+                End Sub)
+    End Sub
 End Class
