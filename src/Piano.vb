@@ -707,33 +707,22 @@ Public Class Piano
     End Sub
 
     Private Sub ScrlLft_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles ScrlLft.ClickUser
-        Dim TotalBeats As Integer
         ' StepDrawStartNo stays between 0 and PitchMapPnl.Width - KeyBrdPnl.Width - TotalBeats*38.
         ' For example, 450 - 72 - 16*38 = -230. Each click moves it by one 38-pixel step.
         StepDrawStartNo += 38
-        Call CallObject(120, Len(-1), -1, Len(TotalBeats), TotalBeats)
-        If StepDrawStartNo > PitchMapPnl.Width - KeyBrdPnl.Width - (TotalBeats * 38) Then
-            ScrlRight.Visible = True
-        End If
         If StepDrawStartNo > 0 Then
             StepDrawStartNo = 0
-            ScrlLft.Visible = False
         End If
-        ' Redrawing after the scroll is left to ChannelFrm.DrawChannels.
+        ' Redrawing after the scroll, arrows included (ResizePitchMap), is left to ChannelFrm.DrawChannels.
         ChannelFrm.DrawChannels()
     End Sub
 
     Private Sub ScrlRight_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles ScrlRight.ClickUser
         Dim TotalBeats As Integer
         StepDrawStartNo -= 38
-        If StepDrawStartNo < 0 Then
-            ScrlLft.Visible = True
-        End If
         Call CallObject(120, Len(-1), -1, Len(TotalBeats), TotalBeats)
         If StepDrawStartNo < PitchMapPnl.Width - KeyBrdPnl.Width - (TotalBeats * 38) Then
             StepDrawStartNo = PitchMapPnl.Width - KeyBrdPnl.Width - (TotalBeats * 38)
-
-            ScrlRight.Visible = False
         End If
         ChannelFrm.DrawChannels()
     End Sub
