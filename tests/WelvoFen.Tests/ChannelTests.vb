@@ -130,7 +130,7 @@ Public Class ChannelTests
                     Gui.NewBeatTrack()
                     Dim Flat As Single() = Enumerable.Repeat(1000.0F, 1000).ToArray()
                     CurrentSong.Tracks(0).Channels(0).Sound = New SongEngine.SoundData With {.Rate = OutRate, .Left = Flat, .Right = Flat}
-                    Dim Player As PlaySoundCls = GetType(SongEngine).GetField("Player", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+                    Dim Player As PlaySoundCls = SoundTests.Player()
                     For Each Key As Integer In {10, 5}
                         Dim Row As Integer
                         Pno.GetYusingKeyNo(Key, Row)

@@ -107,9 +107,13 @@ End Class
 
 ''' <summary>The play and stop buttons, Song Duration and Export WAV, through the forms' handlers.</summary>
 Public Class SoundTests
+    ''' <summary>The engine's sound player, which every play goes through.</summary>
+    Friend Shared Function Player() As PlaySoundCls
+        Return GetType(SongEngine).GetField("Player", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+    End Function
+
     Private Shared Function PlayerState() As Integer
-        Dim Player As PlaySoundCls = GetType(SongEngine).GetField("Player", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Return Player.PlayRunningDx7State
+        Return Player().PlayRunningDx7State
     End Function
 
     <Fact>
