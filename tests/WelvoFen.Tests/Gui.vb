@@ -11,8 +11,9 @@ Imports WelvoFen
 Public Module Gui
     Private Invoker As Control
     Private ReadOnly Answers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
-    ''' <summary>The song's track count and LicensingIsSucessful seen as the main window first opened.</summary>
+    ''' <summary>The song's track count, its length in steps and LicensingIsSucessful seen as the main window first opened.</summary>
     Public StartTrackCount As Integer = -1
+    Public StartSteps As Integer
     Public StartLicensing As Integer = -1
     ''' <summary>The channel panel's properties panel as the start left it: its parent and left edge.</summary>
     Public StartPropertiesPanel As (Parent As Control, Left As Integer)
@@ -116,6 +117,7 @@ Public Module Gui
             StartLicensing = LicensingIsSucessful
             StartPropertiesPanel = (Forms.ChannelFrm.CurChnlPrptyPnl.Parent, Forms.ChannelFrm.CurChnlPrptyPnl.Left)
             CallObject(201, 4, StartTrackCount)
+            CallObject(207, 4, StartSteps)
         End If
         Return Forms.MainFrm
     End Function

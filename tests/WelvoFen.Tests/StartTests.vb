@@ -10,9 +10,7 @@ Public Class StartTests
                     Assert.Equal(0, Gui.StartTrackCount)
                     Assert.False(Main.SaveAsBtn.Enabled)
                     Assert.False(Main.SavAsWavBtn.Enabled)
-                    Dim Steps As Integer
-                    Assert.Equal(1, CallObject(207, 4, Steps))
-                    Assert.Equal(160, Steps)
+                    Assert.Equal(160, Gui.StartSteps)
                     Assert.True(FormLoadingComplete)
                 End Sub)
     End Sub
