@@ -1223,21 +1223,23 @@ Partial Public Class TrackFrm
                 If CallObject(212, Len(FromBeatsX), FromBeatsX, Len(FromBeatsY), FromBeatsY) Then
                     PtnBlkPic.Visible = False
                 End If
-                ' The entry now holds the block's old start step instead of its "track,pattern"
-                ' text.
-                PtnBlks2Mov(I) = XonTime
+                ' The entry now holds the block's track and old start step instead of its
+                ' "track,pattern" text.
+                PtnBlks2Mov(I) = FromBeatsX & "," & XonTime
                 I = I - 1
             Loop
 
 
             For I = 0 To PtnBlks2MovCnt - 1
+                Dim Arry() As String = Split(PtnBlks2Mov(I), ",")
+                FromBeatsX = Arry(0)
                 ToBeatsX = e.X - (TrkDrawStrtStpNo * NoteLengthTrkPix)
                 If ToBeatsX < 0 Then ToBeatsX = 0
                 ' The overlay's travel plus the cursor offset, converted to whole steps, is added
                 ' to each old start. Results below 0 are floored at 0.
                 ToBeatsY = PtnBlkPic.Left - PtnBlkXOnMov + e.X
                 ToBeatsY = ToBeatsY \ NoteLengthTrkPix
-                ToBeatsY = PtnBlks2Mov(I) + ToBeatsY
+                ToBeatsY = Arry(1) + ToBeatsY
                 If ToBeatsY < 0 Then ToBeatsY = 0
                 CallObject(208, _
                             Len(FromBeatsX), FromBeatsX, Len(ToBeatsY), ToBeatsY, Len(ChngOK), ChngOK)

@@ -164,6 +164,31 @@ Public Class TrackTests
     End Sub
 
     <Fact>
+    Public Sub ACtrlGroupOnTwoTracksKeepsEachBlockOnItsTrack()
+        Gui.Run(Sub()
+                    Gui.NewBeatTrack()
+                    Gui.Click(Trk.AddTrkBtn)
+                    CallObject(208, 4, 0, 4, 10, 4, 8)
+                    CallObject(208, 4, 0, 4, 90, 4, 8)
+                    CallObject(208, 4, 1, 4, 20, 4, 8)
+                    Dim Top As Integer = RowTop(0)
+                    Dim Main As MainFrm = Gui.MainWindow()
+                    Gui.Raise(Main, "OnKeyDown", New KeyEventArgs(Keys.ControlKey Or Keys.Control))
+                    For Each Block As Point In {New Point(555, Top + 30), New Point(205, Top + 75 + 30)}
+                        Gui.Mouse(Trk.TrackPic, "Move", Block.X, Block.Y)
+                        Gui.Mouse(Trk.PtnBlkPic, "Down", 0, 5)
+                        Gui.Mouse(Trk.PtnBlkPic, "Up", 0, 5)
+                    Next
+                    Gui.Raise(Main, "OnKeyUp", New KeyEventArgs(Keys.ControlKey))
+                    Gui.Mouse(Trk.PtnBlkPic, "Down", 0, 5)
+                    Gui.Mouse(Trk.PtnBlkPic, "Move", 45, 5)
+                    Gui.Mouse(Trk.PtnBlkPic, "Up", 5, 5)
+                    Assert.Equal("10+8 100+8", Blocks(0))
+                    Assert.Equal("30+8", Blocks(1))
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ScrollButtonsKeepTheViewWithinTheSong()
         Gui.Run(Sub()
                     Gui.NewSong()
