@@ -121,9 +121,9 @@ Public Class Piano
         ' BeatNumPicGph is created only in ResizePitchMap, so that must have run before this.
         BeatNumPicGph.DrawImage(BeatsNumImage.Image, 0, 0, BeatNumPic.Width, BeatNumPic.Height)
         For BNCnt = 0 To Val(TotalBeats) - 1
-            ' Labels are 1-based and placed every 38 pixels (DummyKeyBrdPic.Width), shifted by the
+            ' Labels are 1-based and placed every 38 pixels, the grid's step width, shifted by the
             ' horizontal scroll offset StepDrawStartNo.
-            BeatNumPicGph.DrawString(BNCnt + 1, BeatFont, Brushes.White, DummyKeyBrdPic.Width * BNCnt + StepDrawStartNo, 2)
+            BeatNumPicGph.DrawString(BNCnt + 1, BeatFont, Brushes.White, 38 * BNCnt + StepDrawStartNo, 2)
         Next
         BeatNumPic.Image = BeatNumPicImg
     End Sub
@@ -152,11 +152,13 @@ Public Class Piano
         DummyKbGph.DrawImage(WholeWhite_Opc.Image, LeftKeyBrdX, LeftKeyBrdY, DummyKeyBrdPic.Width, WholeWhite.Height)
         DummyKbGph.DrawString("C", PntrWhite, Brushes.Gray, 20, 1)
         KeyBoardPicGph.DrawString("C", PntrWhite, Brushes.Black, LeftKeyBrdX + 50, 1)
+        PianoScreenMap(KSOcntr).top = LeftKeyBrdY
         PianoScreenMap(KSOcntr).right = LeftKeyBrdX + WholeWhite.Width
         PianoScreenMap(KSOcntr).bottom = LeftKeyBrdY + WholeWhite.Height
         PianoScreenMap(KSOcntr).ItemType = 1
         PianoScreenMap(KSOcntr).ItemNo = 43
 
+        DummyKbScreenMap(KSOcntr).top = LeftKeyBrdY
         DummyKbScreenMap(KSOcntr).right = LeftKeyBrdX + DummyKeyBrdPic.Width
         DummyKbScreenMap(KSOcntr).bottom = LeftKeyBrdY + WholeWhite.Height
         DummyKbScreenMap(KSOcntr).ItemType = 1

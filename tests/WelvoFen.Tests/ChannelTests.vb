@@ -125,6 +125,44 @@ Public Class ChannelTests
     End Sub
 
     <Fact>
+    Public Sub EachStepNumberStandsOverItsOwnColumn()
+        Gui.Run(Sub()
+                    Gui.NewBeatTrack()
+                    Dim Labels As New Bitmap(Pno.BeatNumPic.Image)
+                    Dim Starts As New List(Of Integer)
+                    Dim Blank As Integer = 99
+                    For X As Integer = 0 To Labels.Width - 1
+                        Dim Lit As Boolean = Enumerable.Range(0, Labels.Height).Any(Function(Y) Labels.GetPixel(X, Y).GetBrightness() > 0.8)
+                        If Lit And Blank > 8 Then Starts.Add(X)
+                        Blank = If(Lit, 0, Blank + 1)
+                    Next
+                    Assert.Equal(8, Starts.Count)
+                    For N As Integer = 0 To 7
+                        Assert.InRange(Starts(N) - 38 * N, 0, 8)
+                    Next
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ANoteOnTheTopCKeepsItsRowWhenTheKeyboardScrolls()
+        Gui.Run(Sub()
+                    Gui.NewBeatTrack()
+                    For Clicks As Integer = 1 To 3
+                        Gui.Click(Pno.MovUpBtn)
+                    Next
+                    Dim Row As Integer
+                    Pno.GetYusingKeyNo(43, Row)
+                    Gui.Mouse(Pno.PitchMapPic, "Click", 5, Row + 2)
+                    Assert.Equal(43, EngineTests.Notes()(0).Key)
+                    For Clicks As Integer = 1 To 3
+                        Gui.Click(Pno.MovDwnBtn)
+                    Next
+                    Pno.GetYusingKeyNo(43, Row)
+                    Assert.Equal(EngineTests.Out(116), Row)
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AClickOnANoteSoundsItsOwnKey()
         Gui.Run(Sub()
                     Gui.NewBeatTrack()

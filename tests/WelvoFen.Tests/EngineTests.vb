@@ -28,7 +28,7 @@ Public Class EngineTests
         Return Value
     End Function
 
-    Private Shared Function Notes() As FmBeatSimpleTyp()
+    Friend Shared Function Notes() As FmBeatSimpleTyp()
         Dim Count As Integer
         Dim Buffer(0) As FmBeatSimpleTyp
         CallObject(104, 4, Count, 0, Buffer(0))
