@@ -132,7 +132,8 @@ Public Class ChannelTests
                     Dim Starts As New List(Of Integer)
                     Dim Blank As Integer = 99
                     For X As Integer = 0 To Labels.Width - 1
-                        Dim Lit As Boolean = Enumerable.Range(0, Labels.Height).Any(Function(Y) Labels.GetPixel(X, Y).GetBrightness() > 0.8)
+                        Dim Column As Integer = X
+                        Dim Lit As Boolean = Enumerable.Range(0, Labels.Height).Any(Function(Y) Labels.GetPixel(Column, Y).GetBrightness() > 0.8)
                         If Lit And Blank > 8 Then Starts.Add(X)
                         Blank = If(Lit, 0, Blank + 1)
                     Next
