@@ -138,6 +138,25 @@ Public Class TrackTests
                 End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Holds Ctrl while clicking the block at each TrackPic point, releases it, then drags the last
+    ''' block clicked Steps steps right (5 pixels a step).
+    ''' </summary>
+    Private Sub DragCtrlGroup(ByVal Steps As Integer, ByVal ParamArray Points As Point())
+        Dim Main As MainFrm = Gui.MainWindow()
+        ' A Ctrl press as Mono reports it: the key code with the modifier bit.
+        Gui.Raise(Main, "OnKeyDown", New KeyEventArgs(Keys.ControlKey Or Keys.Control))
+        For Each Block As Point In Points
+            Gui.Mouse(Trk.TrackPic, "Move", Block.X, Block.Y)
+            Gui.Mouse(Trk.PtnBlkPic, "Down", 0, 5)
+            Gui.Mouse(Trk.PtnBlkPic, "Up", 0, 5)
+        Next
+        Gui.Raise(Main, "OnKeyUp", New KeyEventArgs(Keys.ControlKey))
+        Gui.Mouse(Trk.PtnBlkPic, "Down", 0, 5)
+        Gui.Mouse(Trk.PtnBlkPic, "Move", Steps * 5 - 5, 5)
+        Gui.Mouse(Trk.PtnBlkPic, "Up", 5, 5)
+    End Sub
+
     <Fact>
     Public Sub CtrlClickedBlocksDragTogether()
         Gui.Run(Sub()
@@ -146,19 +165,7 @@ Public Class TrackTests
                     Gui.Mouse(Trk.TrackPic, "Down", 150, Top + 30)
                     Trk.TrackDraw()
                     Gui.Mouse(Trk.TrackPic, "Down", 250, Top + 30)
-                    Dim Main As MainFrm = Gui.MainWindow()
-                    ' A Ctrl press as Mono reports it: the key code with the modifier bit.
-                    Gui.Raise(Main, "OnKeyDown", New KeyEventArgs(Keys.ControlKey Or Keys.Control))
-                    For Each X As Integer In {155, 255}
-                        Gui.Mouse(Trk.TrackPic, "Move", X, Top + 30)
-                        Gui.Mouse(Trk.PtnBlkPic, "Down", 0, 5)
-                        Gui.Mouse(Trk.PtnBlkPic, "Up", 0, 5)
-                    Next
-                    Gui.Raise(Main, "OnKeyUp", New KeyEventArgs(Keys.ControlKey))
-                    Gui.Mouse(Trk.TrackPic, "Move", 155, Top + 30)
-                    Gui.Mouse(Trk.PtnBlkPic, "Down", 0, 5)
-                    Gui.Mouse(Trk.PtnBlkPic, "Move", 20, 5)
-                    Gui.Mouse(Trk.PtnBlkPic, "Up", 5, 5)
+                    DragCtrlGroup(5, New Point(155, Top + 30), New Point(255, Top + 30))
                     Assert.Equal("15+8 35+8", Blocks(0))
                 End Sub)
     End Sub
@@ -172,17 +179,7 @@ Public Class TrackTests
                     CallObject(208, 4, 0, 4, 90, 4, 8)
                     CallObject(208, 4, 1, 4, 20, 4, 8)
                     Dim Top As Integer = RowTop(0)
-                    Dim Main As MainFrm = Gui.MainWindow()
-                    Gui.Raise(Main, "OnKeyDown", New KeyEventArgs(Keys.ControlKey Or Keys.Control))
-                    For Each Block As Point In {New Point(555, Top + 30), New Point(205, Top + 75 + 30)}
-                        Gui.Mouse(Trk.TrackPic, "Move", Block.X, Block.Y)
-                        Gui.Mouse(Trk.PtnBlkPic, "Down", 0, 5)
-                        Gui.Mouse(Trk.PtnBlkPic, "Up", 0, 5)
-                    Next
-                    Gui.Raise(Main, "OnKeyUp", New KeyEventArgs(Keys.ControlKey))
-                    Gui.Mouse(Trk.PtnBlkPic, "Down", 0, 5)
-                    Gui.Mouse(Trk.PtnBlkPic, "Move", 45, 5)
-                    Gui.Mouse(Trk.PtnBlkPic, "Up", 5, 5)
+                    DragCtrlGroup(10, New Point(555, Top + 30), New Point(205, Top + 75 + 30))
                     Assert.Equal("10+8 100+8", Blocks(0))
                     Assert.Equal("30+8", Blocks(1))
                 End Sub)
