@@ -1050,24 +1050,27 @@ Partial Public Class TrackFrm
         Dim TempCopyBeats As Integer
         Dim TempYPos As Integer
 
-        ' First pass: each "track,pattern" entry is replaced by that block's start step.
+        ' First pass: each "track,pattern" entry is replaced by that block's track, start step and length.
         For I = 0 To PtnBlks2MovCnt - 1
             Dim Arry() As String = Split(PtnBlks2Mov(I), ",")
             CopyBeats = Arry(0)
             TempYPos = Arry(1)
             CallObject(210, Len(CopyBeats), CopyBeats, Len(TempYPos), TempYPos, Len(TempTime), _
                             TempTime, Len(TempBeatsCnt), TempBeatsCnt)
-            PtnBlks2Mov(I) = TempTime
+            PtnBlks2Mov(I) = CopyBeats & "," & TempTime & "," & TempBeatsCnt
         Next
 
 
         For TempCopyBeats = 0 To PtnBlks2MovCnt - 1
+            Dim Arry() As String = Split(PtnBlks2Mov(TempCopyBeats), ",")
+            CopyBeats = Arry(0)
+            TempBeatsCnt = Arry(2)
             ' The shift in steps is the pixel distance from the copied block's left edge to the
             ' paste click. For example, at 20 pixels per step, copying at 300 and pasting at 420
             ' shifts each block 6 steps. Results below step 0 are floored at 0.
             TempTimeNo = X2Paste - PtnBlkXOnCpy
             TempTimeNo = TempTimeNo \ NoteLengthTrkPix
-            TempTimeNo = PtnBlks2Mov(TempCopyBeats) + TempTimeNo
+            TempTimeNo = Arry(1) + TempTimeNo
             If TempTimeNo < 0 Then TempTimeNo = 0
             CallObject(208, _
                         Len(CopyBeats), CopyBeats, Len(TempTimeNo), TempTimeNo, Len(TempBeatsCnt), TempBeatsCnt)
@@ -1223,9 +1226,9 @@ Partial Public Class TrackFrm
                 If CallObject(212, Len(FromBeatsX), FromBeatsX, Len(FromBeatsY), FromBeatsY) Then
                     PtnBlkPic.Visible = False
                 End If
-                ' The entry now holds the block's track and old start step instead of its
-                ' "track,pattern" text.
-                PtnBlks2Mov(I) = FromBeatsX & "," & XonTime
+                ' The entry now holds the block's track, old start step and length instead of
+                ' its "track,pattern" text.
+                PtnBlks2Mov(I) = FromBeatsX & "," & XonTime & "," & ChngOK
                 I = I - 1
             Loop
 
@@ -1233,6 +1236,7 @@ Partial Public Class TrackFrm
             For I = 0 To PtnBlks2MovCnt - 1
                 Dim Arry() As String = Split(PtnBlks2Mov(I), ",")
                 FromBeatsX = Arry(0)
+                ChngOK = Arry(2)
                 ToBeatsX = e.X - (TrkDrawStrtStpNo * NoteLengthTrkPix)
                 If ToBeatsX < 0 Then ToBeatsX = 0
                 ' The overlay's travel plus the cursor offset, converted to whole steps, is added

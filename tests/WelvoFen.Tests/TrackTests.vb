@@ -138,11 +138,8 @@ Public Class TrackTests
                 End Sub)
     End Sub
 
-    ''' <summary>
-    ''' Holds Ctrl while clicking the block at each TrackPic point, releases it, then drags the last
-    ''' block clicked Steps steps right (5 pixels a step).
-    ''' </summary>
-    Private Sub DragCtrlGroup(ByVal Steps As Integer, ByVal ParamArray Points As Point())
+    ''' <summary>Holds Ctrl while clicking the block at each TrackPic point, then releases it.</summary>
+    Private Sub CtrlClick(ByVal Points As Point())
         Dim Main As MainFrm = Gui.MainWindow()
         ' A Ctrl press as Mono reports it: the key code with the modifier bit.
         Gui.Raise(Main, "OnKeyDown", New KeyEventArgs(Keys.ControlKey Or Keys.Control))
@@ -152,6 +149,11 @@ Public Class TrackTests
             Gui.Mouse(Trk.PtnBlkPic, "Up", 0, 5)
         Next
         Gui.Raise(Main, "OnKeyUp", New KeyEventArgs(Keys.ControlKey))
+    End Sub
+
+    ''' <summary>Ctrl-clicks the blocks at the points, then drags the last one Steps steps right (5 pixels a step).</summary>
+    Private Sub DragCtrlGroup(ByVal Steps As Integer, ByVal ParamArray Points As Point())
+        CtrlClick(Points)
         Gui.Mouse(Trk.PtnBlkPic, "Down", 0, 5)
         Gui.Mouse(Trk.PtnBlkPic, "Move", Steps * 5 - 5, 5)
         Gui.Mouse(Trk.PtnBlkPic, "Up", 5, 5)
@@ -176,12 +178,31 @@ Public Class TrackTests
                     Gui.NewBeatTrack()
                     Gui.Click(Trk.AddTrkBtn)
                     CallObject(208, 4, 0, 4, 10, 4, 8)
-                    CallObject(208, 4, 0, 4, 90, 4, 8)
+                    CallObject(208, 4, 0, 4, 90, 4, 16)
                     CallObject(208, 4, 1, 4, 20, 4, 8)
                     Dim Top As Integer = RowTop(0)
                     DragCtrlGroup(10, New Point(555, Top + 30), New Point(205, Top + 75 + 30))
-                    Assert.Equal("10+8 100+8", Blocks(0))
+                    Assert.Equal("10+8 100+16", Blocks(0))
                     Assert.Equal("30+8", Blocks(1))
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ACopiedGroupOnTwoTracksPastesEachBlockOnItsTrackWithItsLength()
+        Gui.Run(Sub()
+                    Gui.NewBeatTrack()
+                    Gui.Click(Trk.AddTrkBtn)
+                    CallObject(208, 4, 0, 4, 10, 4, 16)
+                    CallObject(208, 4, 1, 4, 20, 4, 8)
+                    Dim Top As Integer = RowTop(0)
+                    CtrlClick({New Point(155, Top + 30), New Point(205, Top + 75 + 30)})
+                    Gui.Mouse(Trk.PtnBlkPic, "Down", 5, 5, MouseButtons.Right)
+                    Trk.PtnBlkMnu.Items(0).PerformClick()
+                    Gui.Mouse(Trk.TrackPic, "Down", 200 + 40 * 5, Top + 30, MouseButtons.Right)
+                    Trk.PtnBlkMnu.Items(0).PerformClick()
+                    Trk.PtnBlkMnu.Close()
+                    Assert.Equal("10+16 50+16", Blocks(0))
+                    Assert.Equal("20+8 60+8", Blocks(1))
                 End Sub)
     End Sub
 
