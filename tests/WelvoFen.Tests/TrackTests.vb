@@ -102,6 +102,15 @@ Public Class TrackTests
         Return Ht
     End Function
 
+    ''' <summary>Copies with the hovered block's right-click menu, then pastes with TrackPic's at X, Y.</summary>
+    Private Sub CopyAndPaste(ByVal X As Integer, ByVal Y As Integer)
+        Gui.Mouse(Trk.PtnBlkPic, "Down", 5, 5, MouseButtons.Right)
+        Trk.PtnBlkMnu.Items(0).PerformClick()
+        Gui.Mouse(Trk.TrackPic, "Down", X, Y, MouseButtons.Right)
+        Trk.PtnBlkMnu.Items(0).PerformClick()
+        Trk.PtnBlkMnu.Close()
+    End Sub
+
     <Fact>
     Public Sub BlocksAreAddedHoveredCopiedPastedDraggedAndDeleted()
         Gui.Run(Sub()
@@ -119,11 +128,7 @@ Public Class TrackTests
                     Assert.True(Trk.PtnBlkPic.Visible)
                     Assert.StartsWith("Patternblock No:0, Step No: 10, Minute:0, Second: 2", Gui.MainWindow().DisplayLbl.Text)
 
-                    Gui.Mouse(Trk.PtnBlkPic, "Down", 5, 5, MouseButtons.Right)
-                    Trk.PtnBlkMnu.Items(0).PerformClick()
-                    Gui.Mouse(Trk.TrackPic, "Down", 150 + 20 * 5, Top + 30, MouseButtons.Right)
-                    Trk.PtnBlkMnu.Items(0).PerformClick()
-                    Trk.PtnBlkMnu.Close()
+                    CopyAndPaste(150 + 20 * 5, Top + 30)
                     Assert.Equal("10+8 30+8 40+8", Blocks(0))
 
                     Gui.Mouse(Trk.TrackPic, "Move", 100 + 40 * 5 + 5, Top + 30)
@@ -196,11 +201,7 @@ Public Class TrackTests
                     CallObject(208, 4, 1, 4, 20, 4, 8)
                     Dim Top As Integer = RowTop(0)
                     CtrlClick({New Point(155, Top + 30), New Point(205, Top + 75 + 30)})
-                    Gui.Mouse(Trk.PtnBlkPic, "Down", 5, 5, MouseButtons.Right)
-                    Trk.PtnBlkMnu.Items(0).PerformClick()
-                    Gui.Mouse(Trk.TrackPic, "Down", 200 + 40 * 5, Top + 30, MouseButtons.Right)
-                    Trk.PtnBlkMnu.Items(0).PerformClick()
-                    Trk.PtnBlkMnu.Close()
+                    CopyAndPaste(200 + 40 * 5, Top + 30)
                     Assert.Equal("10+16 50+16", Blocks(0))
                     Assert.Equal("20+8 60+8", Blocks(1))
                 End Sub)
