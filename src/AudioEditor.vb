@@ -19,7 +19,7 @@ Public Class AudioEditor
     End Sub
 
     Private Sub VolDecBtn_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles VolDecBtn.ClickUser
-        CallObject(227, Len(PlayAudioBtn.TabIndex), PlayAudioBtn.Tag, Len(0), 0, Len(VolIncBtn.Tag), VolIncBtn.Tag, Len(0), 0)
+        CallObject(227, Len(PlayAudioBtn.Tag), PlayAudioBtn.Tag, Len(0), 0, Len(VolIncBtn.Tag), VolIncBtn.Tag, Len(0), 0)
         TrackFrm.DrawAudioEditor(PlayAudioBtn.Tag)
     End Sub
 

@@ -116,7 +116,7 @@ Public Class InstrumentChooser
             ReDim InstrList(InstrNmList.Count - 1)
             InstrList = System.IO.Directory.GetDirectories(Folders.Item(i))
             ReDim ThrSplits(InstrList.Count - 1)
-            ' InstrCnt is the subfolder count less one, while Instrs gets one slot per subfolder.
+            ' Instrs gets one slot per subfolder, and InstrCnt ends as the count of kept folders.
             ' With one "Images" folder among five subfolders, J fills four slots and InstrCnt is
             ' 4, so the draw loops see every instrument.
             InstrCat(i).InstrCnt = InstrList.Count - 1
@@ -139,14 +139,16 @@ Public Class InstrumentChooser
                     For k = 0 To ThrSplits.Count - 1
                         Temp = Split(ThrSplits(k), IO.Path.DirectorySeparatorChar)
                         FineName = Temp(Temp.Count - 1)
-                        ' The sound name is the text before the first dot: "snare.wav" and
-                        ' "snare.v2.wav" both give "snare".
+                        ' The sound name is the file name less its extension: "snare.wav" gives
+                        ' "snare" and "snare.v2.wav" gives "snare.v2".
                         Temp = Split(FineName, ".")
-                        InstrCat(i).Instrs(J).Sounds(k) = Temp(0)
+                        ReDim Preserve Temp(Temp.Count - 2)
+                        InstrCat(i).Instrs(J).Sounds(k) = Join(Temp, ".")
                     Next
                     J += 1
                 End If
             Next
+            InstrCat(i).InstrCnt = J
         Next
 
     End Sub
@@ -157,17 +159,17 @@ Public Class InstrumentChooser
         Dim LineArry(), ItemArry() As String
         Dim K As Integer
 
-        Path = "E:\Projects\BeatStudioSl\InstrumentsList.brl"
-        'Here Path is giving fullpath(with File Name)
-        TotalText = My.Computer.FileSystem.ReadAllText(Path)
+        ' The list file's full path (with file name); the instruments folder in Path stays.
+        Dim ListPath As String = "E:\Projects\BeatStudioSl\InstrumentsList.brl"
+        TotalText = My.Computer.FileSystem.ReadAllText(ListPath)
 
         ' Each line is "Group,Instrument,Sound,Sound,...". A line with a known group adds an
         ' instrument to it, and an unknown group is appended as a new closed category.
         LineArry = Split(TotalText, vbNewLine)
         For I = 0 To LineArry.Count - 1
             Dim thisLine As String = LineArry(I)
-            ' A blank line, including one after a final newline, has no second field, so
-            ' ItemArry(1) below throws.
+            ' A blank line, including one after a final newline, has no second field: it is skipped.
+            If thisLine = "" Then Continue For
             ItemArry = Split(thisLine, ",")
             J = -1
             If InstrCatCnt > 0 Then

@@ -18,10 +18,10 @@ Code1:
         Select Case MsgBox("Do you want to save the project?", MsgBoxStyle.YesNoCancel)
             Case MsgBoxResult.Yes
                 ' With no remembered name, saving happens in SaveProjectDlg_FileOk once the user
-                ' picks a file.
+                ' picks a file; a cancelled dialog keeps the window open.
                 If Me.SaveProjectDlg.FileName = "" Then
                     Me.SaveProjectDlg.Filter = "BeatStudio Project (*.Bsp) | *.Bsp"
-                    Me.SaveProjectDlg.ShowDialog()
+                    If Me.SaveProjectDlg.ShowDialog() <> DialogResult.OK Then e.Cancel = True
 
                 Else
                     ' Each character becomes its UTF-16 code as a Short. "C:\a.Bsp" gives 8
@@ -239,11 +239,13 @@ UpdateScre:
     Private Sub PrireDex1_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewSngBtn.ClickUser
 
         Dim resp As MsgBoxResult = MsgBox("Do you want to save the project?", MsgBoxStyle.YesNoCancel, "IxbeLioBeatStudioJunior")
+        ' Cancel, here or in the file dialog, keeps the current song.
+        If resp = vbCancel Then Exit Sub
         If resp = vbYes Then
             Me.SaveProjectDlg.Filter = "BeatStudio Project (*.Bsp) | *.Bsp"
             ' ShowDialog is modal, so any save in SaveProjectDlg_FileOk completes before the new
             ' song is set up.
-            Me.SaveProjectDlg.ShowDialog()
+            If Me.SaveProjectDlg.ShowDialog() <> DialogResult.OK Then Exit Sub
         End If
         Dim CanOpenOrCreateNewSng As Integer = CallObject(202)
         If CanOpenOrCreateNewSng = 1 Then

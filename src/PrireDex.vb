@@ -51,7 +51,7 @@ Public Class PrireDex
         Label1.Top = 0
 
 
-        If LocalButtonPressType = ButtonPressType.NormalButton Then
+        If LocalButtonPressType = ButtonPressType.SelectButtton Then
             If LocalIsButtonPressed Then  'if pressed already stay pressed
                 BackgroundImage = LocalPictureMouseDown
             Else

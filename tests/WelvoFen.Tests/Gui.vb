@@ -72,11 +72,16 @@ Public Module Gui
     End Sub
 
     Private Function Boxes(ByVal Parent As Control) As IEnumerable(Of TextBox)
-        Return Parent.Controls.OfType(Of TextBox)().Concat(Parent.Controls.Cast(Of Control)().SelectMany(AddressOf Boxes))
+        Return Inside(Of TextBox)(Parent)
     End Function
 
-    Private Function Buttons(ByVal Parent As Control) As IEnumerable(Of Button)
-        Return Parent.Controls.OfType(Of Button)().Concat(Parent.Controls.Cast(Of Control)().SelectMany(AddressOf Buttons))
+    Friend Function Buttons(ByVal Parent As Control) As IEnumerable(Of Button)
+        Return Inside(Of Button)(Parent)
+    End Function
+
+    ''' <summary>Every control of a kind within a parent, at any depth.</summary>
+    Friend Function Inside(Of T As Control)(ByVal Parent As Control) As IEnumerable(Of T)
+        Return Parent.Controls.OfType(Of T)().Concat(Parent.Controls.Cast(Of Control)().SelectMany(AddressOf Inside(Of T)))
     End Function
 
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)

@@ -46,6 +46,50 @@ Public Class InstrumentTests
     End Sub
 
     <Fact>
+    Public Sub AFolderWithoutImagesListsEveryInstrumentAndASoundNameKeepsItsDots()
+        Gui.Run(Sub()
+                    Gui.NewBeatTrack()
+                    Dim Folder As String = Path.Combine(Path.GetTempPath(), "welvofen-instruments")
+                    Directory.CreateDirectory(Path.Combine(Folder, "Keys", "Organ"))
+                    Directory.CreateDirectory(Path.Combine(Folder, "Keys", "Piano"))
+                    AudioTests.MakeWave(Path.Combine(Folder, "Keys", "Organ", "Low.wav"), AudioTests.Ramp(1))
+                    AudioTests.MakeWave(Path.Combine(Folder, "Keys", "Piano", "Soft.v2.wav"), AudioTests.Ramp(1))
+                    BeatStudioRegKey.SetValue("InstrumentsPath", Folder)
+                    Try
+                        Chooser.InitializeInstrumentChooser()
+                        Assert.Equal(2, Chooser.InstrCat(0).InstrCnt)
+                        Choose("Keys", "Piano", "Soft.v2")
+                        Assert.Equal("Keys/Piano/Soft.v2", Names())
+                    Finally
+                        BeatStudioRegKey.SetValue("InstrumentsPath", Gui.InstrumentsFolder)
+                        Chooser.InitializeInstrumentChooser()
+                    End Try
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AListFileEndingInANewlineAddsItsLinesAndPreviewsStillReadTheFolder()
+        Gui.Run(Sub()
+                    Gui.NewBeatTrack()
+                    ' The list's fixed path, "E:\Projects\...", opens under the working folder with MONO_IOMAP.
+                    Dim Drive As String = Path.Combine(Environment.CurrentDirectory, "E:")
+                    Directory.CreateDirectory(Path.Combine(Drive, "Projects", "BeatStudioSl"))
+                    File.WriteAllText(Path.Combine(Drive, "Projects", "BeatStudioSl", "InstrumentsList.brl"), "Pads,Warm,Soft" & vbCrLf & "Synth,Lead,Sine" & vbCrLf)
+                    Try
+                        Dim Count As Integer = Chooser.InstrCatCnt
+                        Chooser.LoadInstrumentListFromFile()
+                        Assert.Equal(Count + 1, Chooser.InstrCatCnt)
+                        Assert.Equal("Pads", Chooser.InstrCat(Count).GrpName)
+                        Choose("Synth", "Lead", "Sine")
+                        Assert.Equal("Synth/Lead/Sine", Names())
+                    Finally
+                        Directory.Delete(Drive, True)
+                        Chooser.InitializeInstrumentChooser()
+                    End Try
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TheFirstClickAfterThePopUpReopensOpensWhatItNames()
         Gui.Run(Sub()
                     Gui.NewBeatTrack()

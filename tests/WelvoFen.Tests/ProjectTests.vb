@@ -58,13 +58,17 @@ Public Class ProjectTests
         Unlicensed = WasUnlicensed
     End Sub
 
-    ''' <summary>The next file dialog is answered with this name, as a user choosing it would.</summary>
-    Private Shared Sub AnswerFile(ByVal Dialog As FileDialog, ByVal FileName As String)
+    ''' <summary>
+    ''' The next file dialog is answered as a user would: this name typed in its name box and Save
+    ''' pressed, or Cancel pressed when the name is Nothing.
+    ''' </summary>
+    Private Shared Sub AnswerFile(ByVal FileName As String)
         Gui.Answer(Function(F) F.GetType().Namespace = "System.Windows.Forms" AndAlso F.GetType().Name <> "MessageBoxForm",
                    Sub(F)
-                       Dialog.FileName = FileName
-                       Gui.Raise(Dialog, "OnFileOk", New ComponentModel.CancelEventArgs())
-                       F.Close()
+                       If FileName IsNot Nothing Then
+                           Gui.Inside(Of ComboBox)(F).First(Function(C) C.GetType() Is GetType(ComboBox) AndAlso C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                       End If
+                       Gui.Buttons(F).First(Function(B) B.Text.Replace("&", "") = If(FileName Is Nothing, "Cancel", "Save")).PerformClick()
                    End Sub)
     End Sub
 
@@ -77,8 +81,16 @@ Public Class ProjectTests
                     Dim FileName As String = Path.Combine(Path.GetTempPath(), "welvofen-new.Bsp")
                     File.Delete(FileName)
                     Dim Saved As String = Describe(CurrentSong)
+                    ' Cancel, on the prompt or in the file dialog, keeps the song.
+                    Gui.AnswerMessage("Cancel")
+                    Gui.Click(Main.NewSngBtn)
                     Gui.AnswerMessage("Yes")
-                    AnswerFile(Main.SaveProjectDlg, FileName)
+                    AnswerFile(Nothing)
+                    Gui.Click(Main.NewSngBtn)
+                    Assert.Equal(Saved, Describe(CurrentSong))
+                    Assert.False(File.Exists(FileName))
+                    Gui.AnswerMessage("Yes")
+                    AnswerFile(FileName)
                     Gui.Click(Main.NewSngBtn)
                     Assert.True(File.Exists(FileName))
                     Assert.Equal(0, EngineTests.Out(201))
@@ -123,6 +135,13 @@ Public Class ProjectTests
         Gui.Run(Sub()
                     Dim Main As MainFrm = Gui.MainWindow()
                     Gui.AnswerMessage("Cancel")
+                    Main.Close()
+                    Gui.Settle()
+                    Assert.True(Main.Visible)
+                    ' Yes with no remembered name, then Cancel in the file dialog, keeps it too.
+                    Main.SaveProjectDlg.FileName = ""
+                    Gui.AnswerMessage("Yes")
+                    AnswerFile(Nothing)
                     Main.Close()
                     Gui.Settle()
                     Assert.True(Main.Visible)

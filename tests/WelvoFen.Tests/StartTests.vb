@@ -14,4 +14,21 @@ Public Class StartTests
                     Assert.True(FormLoadingComplete)
                 End Sub)
     End Sub
+
+    <Fact>
+    Public Sub AButtonLoadsWithThePictureOfItsPressedState()
+        Gui.Run(Sub()
+                    Dim Normal As New Bitmap(4, 4), Down As New Bitmap(4, 4)
+                    ' A pressed select button shows its down picture; a normal button shows its normal one.
+                    Dim Selected As New PrireDex With {.UserPictureNormal = Normal, .UserPictureMouseDown = Down,
+                                                       .UserButtonPressType = PrireDex.ButtonPressType.SelectButtton, .UserIsButtonPressed = True}
+                    Dim Plain As New PrireDex With {.UserPictureNormal = Normal, .UserPictureMouseDown = Down, .UserIsButtonPressed = True}
+                    Using Host As New Form()
+                        Host.Controls.AddRange({Selected, Plain})
+                        Host.Show()
+                        Assert.Same(Down, Selected.BackgroundImage)
+                        Assert.Same(Normal, Plain.BackgroundImage)
+                    End Using
+                End Sub)
+    End Sub
 End Class
