@@ -56,6 +56,9 @@ Public Class ChannelFrm
         ChannelPic.Width = ChannelPanel.Width - 30
         ChannelPic.Top = AddChnlBtn.Height + 10
         ChannelPic.Left = 10
+        ' The old bitmap goes unless it is on screen, where DrawChannels replaces it.
+        If ChannelImg IsNot Nothing AndAlso ChannelImg IsNot ChannelPic.Image Then ChannelImg.Dispose()
+        If ChannelGph IsNot Nothing Then ChannelGph.Dispose()
         ChannelImg = New Bitmap(ChannelPic.Width, ChannelPic.Height)
         ChannelGph = Graphics.FromImage(ChannelImg)
         Piano.ResizePitchMap()
@@ -101,6 +104,8 @@ Public Class ChannelFrm
         ' The bottom beat strip is drawn last, so it covers the lower end of the stretched piano
         ' map.
         tmpGph.DrawImage(Piano.BeatsNumImage.Image, 0, tmpImage.Height - Piano.BeatNumPic.Height, tmpImage.Width, Piano.BeatNumPic.Height)
+        tmpGph.Dispose()
+        If CurChnlPrptyPic.Image IsNot Nothing Then CurChnlPrptyPic.Image.Dispose()
         CurChnlPrptyPic.Image = tmpImage
 
     End Sub
@@ -200,7 +205,7 @@ Public Class ChannelFrm
             ChnlScreenMap(CurChannel + ChannelCount).ItemNo = CurChannel
             'creating screenmap for pattern blk
             ChnlScreenMap(CurChannel + (ChannelCount * 2)).left = ChnlDrawWdth - Piano.KeyBrdPnl.Width - CurChnlPrptyPnl.Width
-            ChnlScreenMap(CurChannel + (ChannelCount * 2)).right = ChnlScreenMap(CurChannel).left + NoOFItems + Piano.KeyBrdPnl.Width + CurChnlPrptyPnl.Width
+            ChnlScreenMap(CurChannel + (ChannelCount * 2)).right = ChnlScreenMap(CurChannel + (ChannelCount * 2)).left + NoOFItems + Piano.KeyBrdPnl.Width + CurChnlPrptyPnl.Width
             ChnlScreenMap(CurChannel + (ChannelCount * 2)).top = ChnlDrawTop
             ' ChnlDrawCnt is used so the taller active strip stays clickable over its full height.
             ChnlScreenMap(CurChannel + (ChannelCount * 2)).bottom = ChnlDrawTop + ChnlDrawCnt
@@ -258,6 +263,7 @@ Public Class ChannelFrm
                 ' 380 becomes 360.
                 ChannelGph.DrawImage(BlockImage, ChnlDrawWdth, ChnlDrawTop, NoOFItems - 20, ChnlDrawCnt)
                 BlockGph.Dispose()
+                BlockImage.Dispose()
 
             End If
 
@@ -265,6 +271,7 @@ Public Class ChannelFrm
         Next
         ' The picture is assigned only after every strip is drawn, so an early exit above leaves
         ' the previous image on screen.
+        If ChannelPic.Image IsNot Nothing Then ChannelPic.Image.Dispose()
         ChannelPic.Image = ChannelImg
     End Sub
     ''' <summary>

@@ -412,6 +412,10 @@ Public Class InstrumentChooser
                 End If
             End If
         Next
+        Graphic.Dispose()
+        InstrImageBrush.Dispose()
+        FullBackGrndBrush.Dispose()
+        If PopUpInstrPic.Image IsNot Nothing Then PopUpInstrPic.Image.Dispose()
         PopUpInstrPic.Image = InTypeImg
         PopUpInstrPic.Refresh()
     End Sub
@@ -452,9 +456,9 @@ Public Class InstrumentChooser
                 DrawPopUpInstrButtons()
             Case 3
                 SoundChoosen = ItemNo
-                ' Names go out as character codes. Asc gives the ANSI code, unlike the AscW used
-                ' for the folder name. An empty name makes a zero-length array, and reading
-                ' element 0 in the call below throws.
+                ' Names go out as character codes. AscW gives the UTF-16 code, as for the folder
+                ' name and as code 2 gives them back. An empty name makes a zero-length array, and
+                ' reading element 0 in the call below throws.
                 Dim GrpChrs() As Char = InstrCat(CategoryChoosen).GrpName.ToArray
                 Dim GrpCodes() As Short
                 Dim InstrChrs() As Char = InstrCat(CategoryChoosen).Instrs(InstrumentChoosen).InstrName.ToArray
@@ -464,13 +468,13 @@ Public Class InstrumentChooser
                 ReDim InstrCodes(InstrChrs.Length - 1)
                 Dim SndCodes(SndChrs.Length - 1) As Short
                 For M As Integer = 0 To GrpChrs.Length - 1
-                    GrpCodes(M) = Asc(GrpChrs(M))
+                    GrpCodes(M) = AscW(GrpChrs(M))
                 Next
                 For N As Integer = 0 To InstrChrs.Length - 1
-                    InstrCodes(N) = Asc(InstrChrs(N))
+                    InstrCodes(N) = AscW(InstrChrs(N))
                 Next
                 For O As Integer = 0 To SndChrs.Length - 1
-                    SndCodes(O) = Asc(SndChrs(O))
+                    SndCodes(O) = AscW(SndChrs(O))
                 Next
                 ' Only a result of 1 commits the choice: the summary is redrawn and the pop-up
                 ' hidden. Otherwise the pop-up stays open with SoundChoosen already set.

@@ -93,7 +93,7 @@ Public Class Piano
         ' properties panel.
         PitchMapPnl.Width = CType(Val(TotalBeats) * 38 + KeyBrdPnl.Width + 5, Integer)
         If PitchMapPnl.Width > ChannelFrm.ChannelPic.Width - ChannelFrm.CurChnlPrptyPnl.Width Then
-            PitchMapPnl.Width = ChannelFrm.ChannelPic.Width - ChannelFrm.CurChnlPrptyPnl.Width + 5
+            PitchMapPnl.Width = ChannelFrm.ChannelPic.Width - ChannelFrm.CurChnlPrptyPnl.Width
         End If
         PitchMapPic.Width = PitchMapPnl.Width - (KeyBrdPnl.Width + 5)
         ScrlRight.Left = PitchMapPnl.Width - ScrlRight.Width - 10
@@ -125,6 +125,7 @@ Public Class Piano
             ' horizontal scroll offset StepDrawStartNo.
             BeatNumPicGph.DrawString(BNCnt + 1, BeatFont, Brushes.White, 38 * BNCnt + StepDrawStartNo, 2)
         Next
+        BeatFont.Dispose()
         BeatNumPic.Image = BeatNumPicImg
     End Sub
     Public Sub DrawFirstWhite()
@@ -553,9 +554,10 @@ Public Class Piano
         Dim BeatsInScr() As FmBeatSimpleTyp
         Dim BeatPartCnt As Integer
         CurrBoxNo = CType(e.X \ DummyKeyBrdPic.Width, Integer)
-        ' Snaps the hover column to the step under the mouse. For example, e.X 100 gives 76.
+        ' Snaps the hover column to the step under the mouse, counted from the scroll offset
+        ' StepDrawStartNo as a click counts it. For example, e.X 100 gives 76 with no scroll.
         ' DrawOnPitchMap paints the dummy keyboard there.
-        BeatPosOnMov = CType(e.X \ 38, Integer) * 38
+        BeatPosOnMov = CType((e.X - StepDrawStartNo) \ 38, Integer) * 38 + StepDrawStartNo
 
         If GetScreenObjectAtMousePostion(e.X, e.Y, PitchMapScreenMapCnt, PitchMapScreenMap, FromBoxScreenObj) = True Then
             DurationPic.Left = FromBoxScreenObj.left
@@ -576,6 +578,8 @@ Public Class Piano
             Else
                 DurationPic.Width = 38
             End If
+            ' The last move's bitmap, on screen until the new one replaces it, goes with its Graphics.
+            DurationPicGph.Dispose()
             DurationPicImg = New Bitmap(DurationPic.Width, DurationPic.Height)
             DurationPicGph = Graphics.FromImage(DurationPicImg)
             DurationPicGph.DrawImage(MidImg.Image, 0, 0, DurationPic.Width, DurationPic.Height)
@@ -587,11 +591,12 @@ Public Class Piano
                 DurationPicGph.DrawImage(DrgLeftPic.Image, 0, 0, DrgLeftPic.Width, DrgLeftPic.Height)
             End If
             DurationPicGph.DrawImage(DragRightPic.Image, DurationPic.Width - DragRightPic.Width, 0, DragRightPic.Width, DragRightPic.Height)
+            DurationPic.Image.Dispose()
             DurationPic.Image = DurationPicImg
             Call GetPinStatus()
             ' The delete/pin panel sits left of the note unless it would run past the left edge,
             ' and then it goes to the right.
-            If e.X > DelPinPnl.Width Then
+            If DurationPic.Left > DelPinPnl.Width Then
                 DelPinPnl.Left = (DurationPic.Left) - DelPinPnl.Width
             Else
                 DelPinPnl.Left = DurationPic.Left + DurationPic.Width

@@ -320,9 +320,11 @@ Partial Public Class TrackFrm
         Dim TrackVol As Integer
         Dim InstCount As Integer
         Dim TrkType As Integer
-        Dim SelTrkType As Integer
+        ' -1 stays when no track is selected, so neither panel is shown for it.
+        Dim SelTrkType As Integer = -1
         Dim TrkNoSelected As Integer
         Dim NoOfTrks As Integer
+        Dim VolFont As New Font("Times New Roman", 10, FontStyle.Regular)
 
         TrkGph.DrawImage(TrackCtrlImage.Image, 0, 0, TrkLeftSpace, TrackPnl.Height)
 
@@ -426,7 +428,7 @@ Partial Public Class TrackFrm
             TrkGph.DrawImage(VolSliderPic.Image, CtrlVolLeft, CtrlVolTop + _
                       (TrkVolPic.Height - 8) - VolOffset, TrkVolPic.Width, 10)
 
-            TrkGph.DrawString(TrackVol, New Font("Times New Roman", 10, FontStyle.Regular), Brushes.Red, _
+            TrkGph.DrawString(TrackVol, VolFont, Brushes.Red, _
                         CtrlVolLeft + TrkVolPic.Width, CtrlVolTop)
 
             TrkGph.DrawImage(TrkPanPic.Image, CtrlPanLeft, CtrlPanTop, _
@@ -565,7 +567,13 @@ Partial Public Class TrackFrm
         End If
 
         TrackPic.Image = TrkImg
+        ' The last draw's song strip goes; the designer's empty strip stays for the next resize.
+        If MainFrm.SongPic.Image IsNot Nothing AndAlso MainFrm.SongPic.Image IsNot TrackOutImage.Image Then MainFrm.SongPic.Image.Dispose()
         MainFrm.SongPic.Image = SongImg
+        SongGph.Dispose()
+        AudioTrkGph.Dispose()
+        AudioTrkPic.Dispose()
+        VolFont.Dispose()
 
     End Sub
 
