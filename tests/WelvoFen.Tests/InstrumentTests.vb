@@ -50,6 +50,7 @@ Public Class InstrumentTests
         Gui.Run(Sub()
                     Gui.NewBeatTrack()
                     Dim Folder As String = Path.Combine(Path.GetTempPath(), "welvofen-instruments")
+                    If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
                     Directory.CreateDirectory(Path.Combine(Folder, "Keys", "Organ"))
                     Directory.CreateDirectory(Path.Combine(Folder, "Keys", "Piano"))
                     AudioTests.MakeWave(Path.Combine(Folder, "Keys", "Organ", "Low.wav"), AudioTests.Ramp(1))
