@@ -59,25 +59,17 @@ Public Module Gui
     ''' <summary>The next message box is answered with the button of this text (OK, Yes, No, Cancel).</summary>
     Public Sub AnswerMessage(ByVal ButtonText As String)
         Answer(Function(F) F.GetType().Name = "MessageBoxForm",
-               Sub(F) Buttons(F).First(Function(B) B.Text.Replace("&", "") = ButtonText).PerformClick())
+               Sub(F) Inside(Of Button)(F).First(Function(B) B.Text.Replace("&", "") = ButtonText).PerformClick())
     End Sub
 
     ''' <summary>The next input box gets this text and OK.</summary>
     Public Sub AnswerInput(ByVal Text As String)
-        Answer(Function(F) Not F.GetType().Namespace.StartsWith("WelvoFen") AndAlso Boxes(F).Any(),
+        Answer(Function(F) Not F.GetType().Namespace.StartsWith("WelvoFen") AndAlso Inside(Of TextBox)(F).Any(),
                Sub(F)
-                   Boxes(F).First().Text = Text
-                   Buttons(F).First(Function(B) B.Text.Replace("&", "") = "OK").PerformClick()
+                   Inside(Of TextBox)(F).First().Text = Text
+                   Inside(Of Button)(F).First(Function(B) B.Text.Replace("&", "") = "OK").PerformClick()
                End Sub)
     End Sub
-
-    Private Function Boxes(ByVal Parent As Control) As IEnumerable(Of TextBox)
-        Return Inside(Of TextBox)(Parent)
-    End Function
-
-    Friend Function Buttons(ByVal Parent As Control) As IEnumerable(Of Button)
-        Return Inside(Of Button)(Parent)
-    End Function
 
     ''' <summary>Every control of a kind within a parent, at any depth.</summary>
     Friend Function Inside(Of T As Control)(ByVal Parent As Control) As IEnumerable(Of T)

@@ -68,7 +68,7 @@ Public Class ProjectTests
                        If FileName IsNot Nothing Then
                            Gui.Inside(Of ComboBox)(F).First(Function(C) C.GetType() Is GetType(ComboBox) AndAlso C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
                        End If
-                       Gui.Buttons(F).First(Function(B) B.Text.Replace("&", "") = If(FileName Is Nothing, "Cancel", "Save")).PerformClick()
+                       Gui.Inside(Of Button)(F).First(Function(B) B.Text.Replace("&", "") = If(FileName Is Nothing, "Cancel", "Save")).PerformClick()
                    End Sub)
     End Sub
 
