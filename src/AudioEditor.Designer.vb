@@ -27,12 +27,12 @@ Partial Class AudioEditor
         Me.WavDisplayPic = New System.Windows.Forms.PictureBox
         Me.AudioEditPic = New System.Windows.Forms.PictureBox
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
-        Me.ZoomOutBtn = New PrireDex
-        Me.ZoomInBtn = New PrireDex
-        Me.VolDecBtn = New PrireDex
-        Me.VolIncBtn = New PrireDex
-        Me.StopBtn = New PrireDex
-        Me.PlayAudioBtn = New PrireDex
+        Me.ZoomOutBtn = New PictureButton
+        Me.ZoomInBtn = New PictureButton
+        Me.VolDecBtn = New PictureButton
+        Me.VolIncBtn = New PictureButton
+        Me.StopBtn = New PictureButton
+        Me.PlayAudioBtn = New PictureButton
         Me.AudioEditPnl.SuspendLayout()
         CType(Me.WavDisplayPic, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.AudioEditPic, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -88,7 +88,7 @@ Partial Class AudioEditor
         Me.ZoomOutBtn.Name = "ZoomOutBtn"
         Me.ZoomOutBtn.Size = New System.Drawing.Size(34, 35)
         Me.ZoomOutBtn.TabIndex = 7
-        Me.ZoomOutBtn.UserButtonPressType = PrireDex.ButtonPressType.NormalButton
+        Me.ZoomOutBtn.UserButtonPressType = PictureButton.ButtonPressType.NormalButton
         Me.ZoomOutBtn.UserButtonText = ""
         Me.ZoomOutBtn.UserControlEnabled = True
         Me.ZoomOutBtn.UserDisabledPicture = Nothing
@@ -96,7 +96,7 @@ Partial Class AudioEditor
         Me.ZoomOutBtn.UserPictureMouseDown = CType(resources.GetObject("ZoomOutBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.ZoomOutBtn.UserPictureMouseOver = CType(resources.GetObject("ZoomOutBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.ZoomOutBtn.UserPictureNormal = CType(resources.GetObject("ZoomOutBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.ZoomOutBtn.UserPictureSizeMode = PrireDex.PictureStretchMode.StretchObject
+        Me.ZoomOutBtn.UserPictureSizeMode = PictureButton.PictureStretchMode.StretchObject
         Me.ZoomOutBtn.UserTopPicture = Nothing
         '
         'ZoomInBtn
@@ -108,7 +108,7 @@ Partial Class AudioEditor
         Me.ZoomInBtn.Name = "ZoomInBtn"
         Me.ZoomInBtn.Size = New System.Drawing.Size(34, 35)
         Me.ZoomInBtn.TabIndex = 6
-        Me.ZoomInBtn.UserButtonPressType = PrireDex.ButtonPressType.NormalButton
+        Me.ZoomInBtn.UserButtonPressType = PictureButton.ButtonPressType.NormalButton
         Me.ZoomInBtn.UserButtonText = ""
         Me.ZoomInBtn.UserControlEnabled = True
         Me.ZoomInBtn.UserDisabledPicture = Nothing
@@ -116,7 +116,7 @@ Partial Class AudioEditor
         Me.ZoomInBtn.UserPictureMouseDown = CType(resources.GetObject("ZoomInBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.ZoomInBtn.UserPictureMouseOver = CType(resources.GetObject("ZoomInBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.ZoomInBtn.UserPictureNormal = CType(resources.GetObject("ZoomInBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.ZoomInBtn.UserPictureSizeMode = PrireDex.PictureStretchMode.StretchObject
+        Me.ZoomInBtn.UserPictureSizeMode = PictureButton.PictureStretchMode.StretchObject
         Me.ZoomInBtn.UserTopPicture = Nothing
         '
         'VolDecBtn
@@ -128,7 +128,7 @@ Partial Class AudioEditor
         Me.VolDecBtn.Name = "VolDecBtn"
         Me.VolDecBtn.Size = New System.Drawing.Size(50, 28)
         Me.VolDecBtn.TabIndex = 5
-        Me.VolDecBtn.UserButtonPressType = PrireDex.ButtonPressType.NormalButton
+        Me.VolDecBtn.UserButtonPressType = PictureButton.ButtonPressType.NormalButton
         Me.VolDecBtn.UserButtonText = ""
         Me.VolDecBtn.UserControlEnabled = True
         Me.VolDecBtn.UserDisabledPicture = Nothing
@@ -136,7 +136,7 @@ Partial Class AudioEditor
         Me.VolDecBtn.UserPictureMouseDown = CType(resources.GetObject("VolDecBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.VolDecBtn.UserPictureMouseOver = CType(resources.GetObject("VolDecBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.VolDecBtn.UserPictureNormal = CType(resources.GetObject("VolDecBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.VolDecBtn.UserPictureSizeMode = PrireDex.PictureStretchMode.StretchObject
+        Me.VolDecBtn.UserPictureSizeMode = PictureButton.PictureStretchMode.StretchObject
         Me.VolDecBtn.UserTopPicture = Nothing
         '
         'VolIncBtn
@@ -148,7 +148,7 @@ Partial Class AudioEditor
         Me.VolIncBtn.Name = "VolIncBtn"
         Me.VolIncBtn.Size = New System.Drawing.Size(50, 28)
         Me.VolIncBtn.TabIndex = 4
-        Me.VolIncBtn.UserButtonPressType = PrireDex.ButtonPressType.NormalButton
+        Me.VolIncBtn.UserButtonPressType = PictureButton.ButtonPressType.NormalButton
         Me.VolIncBtn.UserButtonText = ""
         Me.VolIncBtn.UserControlEnabled = True
         Me.VolIncBtn.UserDisabledPicture = Nothing
@@ -156,7 +156,7 @@ Partial Class AudioEditor
         Me.VolIncBtn.UserPictureMouseDown = CType(resources.GetObject("VolIncBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.VolIncBtn.UserPictureMouseOver = CType(resources.GetObject("VolIncBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.VolIncBtn.UserPictureNormal = CType(resources.GetObject("VolIncBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.VolIncBtn.UserPictureSizeMode = PrireDex.PictureStretchMode.StretchObject
+        Me.VolIncBtn.UserPictureSizeMode = PictureButton.PictureStretchMode.StretchObject
         Me.VolIncBtn.UserTopPicture = Nothing
         '
         'StopBtn
@@ -168,7 +168,7 @@ Partial Class AudioEditor
         Me.StopBtn.Name = "StopBtn"
         Me.StopBtn.Size = New System.Drawing.Size(32, 32)
         Me.StopBtn.TabIndex = 3
-        Me.StopBtn.UserButtonPressType = PrireDex.ButtonPressType.NormalButton
+        Me.StopBtn.UserButtonPressType = PictureButton.ButtonPressType.NormalButton
         Me.StopBtn.UserButtonText = ""
         Me.StopBtn.UserControlEnabled = True
         Me.StopBtn.UserDisabledPicture = Nothing
@@ -176,7 +176,7 @@ Partial Class AudioEditor
         Me.StopBtn.UserPictureMouseDown = CType(resources.GetObject("StopBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.StopBtn.UserPictureMouseOver = CType(resources.GetObject("StopBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.StopBtn.UserPictureNormal = CType(resources.GetObject("StopBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.StopBtn.UserPictureSizeMode = PrireDex.PictureStretchMode.StretchObject
+        Me.StopBtn.UserPictureSizeMode = PictureButton.PictureStretchMode.StretchObject
         Me.StopBtn.UserTopPicture = Nothing
         '
         'PlayAudioBtn
@@ -188,7 +188,7 @@ Partial Class AudioEditor
         Me.PlayAudioBtn.Name = "PlayAudioBtn"
         Me.PlayAudioBtn.Size = New System.Drawing.Size(32, 32)
         Me.PlayAudioBtn.TabIndex = 2
-        Me.PlayAudioBtn.UserButtonPressType = PrireDex.ButtonPressType.NormalButton
+        Me.PlayAudioBtn.UserButtonPressType = PictureButton.ButtonPressType.NormalButton
         Me.PlayAudioBtn.UserButtonText = ""
         Me.PlayAudioBtn.UserControlEnabled = True
         Me.PlayAudioBtn.UserDisabledPicture = Nothing
@@ -196,7 +196,7 @@ Partial Class AudioEditor
         Me.PlayAudioBtn.UserPictureMouseDown = CType(resources.GetObject("PlayAudioBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.PlayAudioBtn.UserPictureMouseOver = CType(resources.GetObject("PlayAudioBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.PlayAudioBtn.UserPictureNormal = CType(resources.GetObject("PlayAudioBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.PlayAudioBtn.UserPictureSizeMode = PrireDex.PictureStretchMode.StretchObject
+        Me.PlayAudioBtn.UserPictureSizeMode = PictureButton.PictureStretchMode.StretchObject
         Me.PlayAudioBtn.UserTopPicture = Nothing
         '
         'AudioEditor
@@ -218,11 +218,11 @@ Partial Class AudioEditor
     Friend WithEvents AudioEditPnl As System.Windows.Forms.Panel
     Friend WithEvents AudioEditPic As System.Windows.Forms.PictureBox
     Friend WithEvents WavDisplayPic As System.Windows.Forms.PictureBox
-    Friend WithEvents PlayAudioBtn As PrireDex
-    Friend WithEvents StopBtn As PrireDex
-    Friend WithEvents VolIncBtn As PrireDex
-    Friend WithEvents VolDecBtn As PrireDex
+    Friend WithEvents PlayAudioBtn As PictureButton
+    Friend WithEvents StopBtn As PictureButton
+    Friend WithEvents VolIncBtn As PictureButton
+    Friend WithEvents VolDecBtn As PictureButton
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Friend WithEvents ZoomInBtn As PrireDex
-    Friend WithEvents ZoomOutBtn As PrireDex
+    Friend WithEvents ZoomInBtn As PictureButton
+    Friend WithEvents ZoomOutBtn As PictureButton
 End Class

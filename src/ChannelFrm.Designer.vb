@@ -34,12 +34,12 @@ Partial Class ChannelFrm
         Me.ChnlLeftKbPic = New System.Windows.Forms.PictureBox
         Me.ChnlLeftPic = New System.Windows.Forms.PictureBox
         Me.ChnlPic = New System.Windows.Forms.PictureBox
-        Me.DelChnlBtn = New WelvoFen.PrireDex
-        Me.PlyChnlBtn = New WelvoFen.PrireDex
-        Me.DelCurChnlBtn = New WelvoFen.PrireDex
-        Me.PlyCurChnlBtn = New WelvoFen.PrireDex
-        Me.PlayPtn = New WelvoFen.PrireDex
-        Me.AddChnlBtn = New WelvoFen.PrireDex
+        Me.DelChnlBtn = New WelvoFen.PictureButton
+        Me.PlyChnlBtn = New WelvoFen.PictureButton
+        Me.DelCurChnlBtn = New WelvoFen.PictureButton
+        Me.PlyCurChnlBtn = New WelvoFen.PictureButton
+        Me.PlayPtn = New WelvoFen.PictureButton
+        Me.AddChnlBtn = New WelvoFen.PictureButton
         Me.ChannelPanel.SuspendLayout()
         CType(Me.ChannelPic, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DelPic, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -175,7 +175,7 @@ Partial Class ChannelFrm
         Me.DelChnlBtn.Name = "DelChnlBtn"
         Me.DelChnlBtn.Size = New System.Drawing.Size(16, 16)
         Me.DelChnlBtn.TabIndex = 65
-        Me.DelChnlBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.DelChnlBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.DelChnlBtn.UserButtonText = ""
         Me.DelChnlBtn.UserControlEnabled = True
         Me.DelChnlBtn.UserDisabledPicture = Nothing
@@ -183,7 +183,7 @@ Partial Class ChannelFrm
         Me.DelChnlBtn.UserPictureMouseDown = CType(resources.GetObject("DelChnlBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.DelChnlBtn.UserPictureMouseOver = CType(resources.GetObject("DelChnlBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.DelChnlBtn.UserPictureNormal = CType(resources.GetObject("DelChnlBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.DelChnlBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchImage
+        Me.DelChnlBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchImage
         Me.DelChnlBtn.UserTopPicture = Nothing
         '
         'PlyChnlBtn
@@ -195,7 +195,7 @@ Partial Class ChannelFrm
         Me.PlyChnlBtn.Name = "PlyChnlBtn"
         Me.PlyChnlBtn.Size = New System.Drawing.Size(16, 16)
         Me.PlyChnlBtn.TabIndex = 64
-        Me.PlyChnlBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.PlyChnlBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.PlyChnlBtn.UserButtonText = ""
         Me.PlyChnlBtn.UserControlEnabled = True
         Me.PlyChnlBtn.UserDisabledPicture = Nothing
@@ -203,7 +203,7 @@ Partial Class ChannelFrm
         Me.PlyChnlBtn.UserPictureMouseDown = CType(resources.GetObject("PlyChnlBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.PlyChnlBtn.UserPictureMouseOver = CType(resources.GetObject("PlyChnlBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.PlyChnlBtn.UserPictureNormal = CType(resources.GetObject("PlyChnlBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.PlyChnlBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchImage
+        Me.PlyChnlBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchImage
         Me.PlyChnlBtn.UserTopPicture = Nothing
         '
         'DelCurChnlBtn
@@ -215,7 +215,7 @@ Partial Class ChannelFrm
         Me.DelCurChnlBtn.Name = "DelCurChnlBtn"
         Me.DelCurChnlBtn.Size = New System.Drawing.Size(16, 16)
         Me.DelCurChnlBtn.TabIndex = 63
-        Me.DelCurChnlBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.DelCurChnlBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.DelCurChnlBtn.UserButtonText = ""
         Me.DelCurChnlBtn.UserControlEnabled = True
         Me.DelCurChnlBtn.UserDisabledPicture = Nothing
@@ -223,7 +223,7 @@ Partial Class ChannelFrm
         Me.DelCurChnlBtn.UserPictureMouseDown = CType(resources.GetObject("DelCurChnlBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.DelCurChnlBtn.UserPictureMouseOver = CType(resources.GetObject("DelCurChnlBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.DelCurChnlBtn.UserPictureNormal = CType(resources.GetObject("DelCurChnlBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.DelCurChnlBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchImage
+        Me.DelCurChnlBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchImage
         Me.DelCurChnlBtn.UserTopPicture = Nothing
         '
         'PlyCurChnlBtn
@@ -235,7 +235,7 @@ Partial Class ChannelFrm
         Me.PlyCurChnlBtn.Name = "PlyCurChnlBtn"
         Me.PlyCurChnlBtn.Size = New System.Drawing.Size(16, 16)
         Me.PlyCurChnlBtn.TabIndex = 64
-        Me.PlyCurChnlBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.PlyCurChnlBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.PlyCurChnlBtn.UserButtonText = ""
         Me.PlyCurChnlBtn.UserControlEnabled = True
         Me.PlyCurChnlBtn.UserDisabledPicture = Nothing
@@ -243,7 +243,7 @@ Partial Class ChannelFrm
         Me.PlyCurChnlBtn.UserPictureMouseDown = CType(resources.GetObject("PlyCurChnlBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.PlyCurChnlBtn.UserPictureMouseOver = CType(resources.GetObject("PlyCurChnlBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.PlyCurChnlBtn.UserPictureNormal = CType(resources.GetObject("PlyCurChnlBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.PlyCurChnlBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchImage
+        Me.PlyCurChnlBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchImage
         Me.PlyCurChnlBtn.UserTopPicture = Nothing
         '
         'PlayPtn
@@ -255,7 +255,7 @@ Partial Class ChannelFrm
         Me.PlayPtn.Name = "PlayPtn"
         Me.PlayPtn.Size = New System.Drawing.Size(32, 32)
         Me.PlayPtn.TabIndex = 3
-        Me.PlayPtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.PlayPtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.PlayPtn.UserButtonText = ""
         Me.PlayPtn.UserControlEnabled = True
         Me.PlayPtn.UserDisabledPicture = Nothing
@@ -263,7 +263,7 @@ Partial Class ChannelFrm
         Me.PlayPtn.UserPictureMouseDown = CType(resources.GetObject("PlayPtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.PlayPtn.UserPictureMouseOver = CType(resources.GetObject("PlayPtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.PlayPtn.UserPictureNormal = CType(resources.GetObject("PlayPtn.UserPictureNormal"), System.Drawing.Image)
-        Me.PlayPtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.PlayPtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.PlayPtn.UserTopPicture = Nothing
         '
         'AddChnlBtn
@@ -275,7 +275,7 @@ Partial Class ChannelFrm
         Me.AddChnlBtn.Name = "AddChnlBtn"
         Me.AddChnlBtn.Size = New System.Drawing.Size(32, 32)
         Me.AddChnlBtn.TabIndex = 1
-        Me.AddChnlBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.AddChnlBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.AddChnlBtn.UserButtonText = ""
         Me.AddChnlBtn.UserControlEnabled = True
         Me.AddChnlBtn.UserDisabledPicture = Nothing
@@ -283,7 +283,7 @@ Partial Class ChannelFrm
         Me.AddChnlBtn.UserPictureMouseDown = CType(resources.GetObject("AddChnlBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.AddChnlBtn.UserPictureMouseOver = CType(resources.GetObject("AddChnlBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.AddChnlBtn.UserPictureNormal = CType(resources.GetObject("AddChnlBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.AddChnlBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.AddChnlBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.AddChnlBtn.UserTopPicture = Nothing
         '
         'ChannelFrm
@@ -317,19 +317,19 @@ Partial Class ChannelFrm
 
     End Sub
     Friend WithEvents ChannelPanel As System.Windows.Forms.Panel
-    Friend WithEvents AddChnlBtn As WelvoFen.PrireDex
+    Friend WithEvents AddChnlBtn As WelvoFen.PictureButton
     Friend WithEvents ChannelPic As System.Windows.Forms.PictureBox
-    Friend WithEvents PlayPtn As WelvoFen.PrireDex
+    Friend WithEvents PlayPtn As WelvoFen.PictureButton
     Friend WithEvents DelPic As System.Windows.Forms.PictureBox
     Friend WithEvents BeatsCntCmbo As System.Windows.Forms.ComboBox
     Friend WithEvents PlayPic As System.Windows.Forms.PictureBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents CurChnlPrptyPnl As System.Windows.Forms.Panel
     Friend WithEvents CurChnlPrptyPic As System.Windows.Forms.PictureBox
-    Friend WithEvents PlyCurChnlBtn As WelvoFen.PrireDex
-    Friend WithEvents DelCurChnlBtn As WelvoFen.PrireDex
-    Friend WithEvents PlyChnlBtn As WelvoFen.PrireDex
-    Friend WithEvents DelChnlBtn As WelvoFen.PrireDex
+    Friend WithEvents PlyCurChnlBtn As WelvoFen.PictureButton
+    Friend WithEvents DelCurChnlBtn As WelvoFen.PictureButton
+    Friend WithEvents PlyChnlBtn As WelvoFen.PictureButton
+    Friend WithEvents DelChnlBtn As WelvoFen.PictureButton
     Friend WithEvents ChnlLeftKbPic As System.Windows.Forms.PictureBox
     Friend WithEvents ChnlLeftPic As System.Windows.Forms.PictureBox
     Friend WithEvents ChnlPic As System.Windows.Forms.PictureBox

@@ -41,8 +41,8 @@ Partial Class InstrumentChooser
         Me.InstrTopPic = New System.Windows.Forms.PictureBox()
         Me.ChsInstrTimer = New System.Windows.Forms.Timer(Me.components)
         Me.SoundSelected = New System.Windows.Forms.PictureBox()
-        Me.MovDwnBtn = New PrireDex()
-        Me.MovUpBtn = New PrireDex()
+        Me.MovDwnBtn = New PictureButton()
+        Me.MovUpBtn = New PictureButton()
         Me.PopUpPnl.SuspendLayout()
         Me.PopUpInstrPnl.SuspendLayout()
         CType(Me.PopUpInstrPic, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -238,7 +238,7 @@ Partial Class InstrumentChooser
         Me.MovDwnBtn.Name = "MovDwnBtn"
         Me.MovDwnBtn.Size = New System.Drawing.Size(65, 23)
         Me.MovDwnBtn.TabIndex = 2
-        Me.MovDwnBtn.UserButtonPressType = PrireDex.ButtonPressType.NormalButton
+        Me.MovDwnBtn.UserButtonPressType = PictureButton.ButtonPressType.NormalButton
         Me.MovDwnBtn.UserButtonText = ""
         Me.MovDwnBtn.UserControlEnabled = True
         Me.MovDwnBtn.UserDisabledPicture = CType(resources.GetObject("MovDwnBtn.UserDisabledPicture"), System.Drawing.Image)
@@ -246,7 +246,7 @@ Partial Class InstrumentChooser
         Me.MovDwnBtn.UserPictureMouseDown = CType(resources.GetObject("MovDwnBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.MovDwnBtn.UserPictureMouseOver = CType(resources.GetObject("MovDwnBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.MovDwnBtn.UserPictureNormal = CType(resources.GetObject("MovDwnBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.MovDwnBtn.UserPictureSizeMode = PrireDex.PictureStretchMode.StretchImage
+        Me.MovDwnBtn.UserPictureSizeMode = PictureButton.PictureStretchMode.StretchImage
         Me.MovDwnBtn.UserTopPicture = Nothing
         '
         'MovUpBtn
@@ -258,7 +258,7 @@ Partial Class InstrumentChooser
         Me.MovUpBtn.Name = "MovUpBtn"
         Me.MovUpBtn.Size = New System.Drawing.Size(65, 23)
         Me.MovUpBtn.TabIndex = 1
-        Me.MovUpBtn.UserButtonPressType = PrireDex.ButtonPressType.NormalButton
+        Me.MovUpBtn.UserButtonPressType = PictureButton.ButtonPressType.NormalButton
         Me.MovUpBtn.UserButtonText = ""
         Me.MovUpBtn.UserControlEnabled = True
         Me.MovUpBtn.UserDisabledPicture = CType(resources.GetObject("MovUpBtn.UserDisabledPicture"), System.Drawing.Image)
@@ -266,7 +266,7 @@ Partial Class InstrumentChooser
         Me.MovUpBtn.UserPictureMouseDown = CType(resources.GetObject("MovUpBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.MovUpBtn.UserPictureMouseOver = CType(resources.GetObject("MovUpBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.MovUpBtn.UserPictureNormal = CType(resources.GetObject("MovUpBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.MovUpBtn.UserPictureSizeMode = PrireDex.PictureStretchMode.StretchImage
+        Me.MovUpBtn.UserPictureSizeMode = PictureButton.PictureStretchMode.StretchImage
         Me.MovUpBtn.UserTopPicture = Nothing
         '
         'InstrumentChooser
@@ -323,8 +323,8 @@ Partial Class InstrumentChooser
     Friend WithEvents InstrBottomPic As System.Windows.Forms.PictureBox
     Friend WithEvents CatgTopPic As System.Windows.Forms.PictureBox
     Friend WithEvents InstrTopPic As System.Windows.Forms.PictureBox
-    Friend WithEvents MovUpBtn As PrireDex
-    Friend WithEvents MovDwnBtn As PrireDex
+    Friend WithEvents MovUpBtn As PictureButton
+    Friend WithEvents MovDwnBtn As PictureButton
     Friend WithEvents ChsInstrTimer As System.Windows.Forms.Timer
     Friend WithEvents SoundSelected As System.Windows.Forms.PictureBox
 End Class

@@ -39,7 +39,7 @@ Partial Class LicenseActivateFrm
         Me.Label5 = New System.Windows.Forms.Label()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.PrireDex1 = New WelvoFen.PrireDex()
+        Me.PrireDex1 = New WelvoFen.PictureButton()
         Me.Panel1.SuspendLayout()
         Me.GroupBox1.SuspendLayout()
         Me.Panel2.SuspendLayout()
@@ -198,7 +198,7 @@ Partial Class LicenseActivateFrm
         Me.PrireDex1.Name = "PrireDex1"
         Me.PrireDex1.Size = New System.Drawing.Size(109, 30)
         Me.PrireDex1.TabIndex = 4
-        Me.PrireDex1.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.PrireDex1.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.PrireDex1.UserButtonText = "Free Trail"
         Me.PrireDex1.UserControlEnabled = True
         Me.PrireDex1.UserDisabledPicture = Nothing
@@ -206,7 +206,7 @@ Partial Class LicenseActivateFrm
         Me.PrireDex1.UserPictureMouseDown = Nothing
         Me.PrireDex1.UserPictureMouseOver = Nothing
         Me.PrireDex1.UserPictureNormal = Nothing
-        Me.PrireDex1.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.None
+        Me.PrireDex1.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.None
         Me.PrireDex1.UserTopPicture = Nothing
         '
         'LicenseActivateFrm
@@ -250,5 +250,5 @@ Partial Class LicenseActivateFrm
     Friend WithEvents Message As System.Windows.Forms.Label
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
-    Friend WithEvents PrireDex1 As PrireDex
+    Friend WithEvents PrireDex1 As PictureButton
 End Class

@@ -34,15 +34,15 @@ Partial Class MainFrm
         Me.TopPic = New System.Windows.Forms.PictureBox
         Me.OutTrkLbl = New System.Windows.Forms.Label
         Me.MainToolTip = New System.Windows.Forms.ToolTip(Me.components)
-        Me.AboutBtn = New WelvoFen.PrireDex
-        Me.SaveBtn = New WelvoFen.PrireDex
-        Me.SngDurBtn = New WelvoFen.PrireDex
-        Me.SavAsWavBtn = New WelvoFen.PrireDex
-        Me.StopBtn = New WelvoFen.PrireDex
-        Me.NewSngBtn = New WelvoFen.PrireDex
-        Me.OpenBtn = New WelvoFen.PrireDex
-        Me.PlySngBtn = New WelvoFen.PrireDex
-        Me.SaveAsBtn = New WelvoFen.PrireDex
+        Me.AboutBtn = New WelvoFen.PictureButton
+        Me.SaveBtn = New WelvoFen.PictureButton
+        Me.SngDurBtn = New WelvoFen.PictureButton
+        Me.SavAsWavBtn = New WelvoFen.PictureButton
+        Me.StopBtn = New WelvoFen.PictureButton
+        Me.NewSngBtn = New WelvoFen.PictureButton
+        Me.OpenBtn = New WelvoFen.PictureButton
+        Me.PlySngBtn = New WelvoFen.PictureButton
+        Me.SaveAsBtn = New WelvoFen.PictureButton
         Me.SongPnl.SuspendLayout()
         CType(Me.SongPic, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TopPnl.SuspendLayout()
@@ -126,7 +126,7 @@ Partial Class MainFrm
         Me.AboutBtn.Name = "AboutBtn"
         Me.AboutBtn.Size = New System.Drawing.Size(32, 32)
         Me.AboutBtn.TabIndex = 58
-        Me.AboutBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.AboutBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.AboutBtn.UserButtonText = ""
         Me.AboutBtn.UserControlEnabled = True
         Me.AboutBtn.UserDisabledPicture = Nothing
@@ -134,7 +134,7 @@ Partial Class MainFrm
         Me.AboutBtn.UserPictureMouseDown = CType(resources.GetObject("AboutBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.AboutBtn.UserPictureMouseOver = CType(resources.GetObject("AboutBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.AboutBtn.UserPictureNormal = CType(resources.GetObject("AboutBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.AboutBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.None
+        Me.AboutBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.None
         Me.AboutBtn.UserTopPicture = Nothing
         '
         'SaveBtn
@@ -146,7 +146,7 @@ Partial Class MainFrm
         Me.SaveBtn.Name = "SaveBtn"
         Me.SaveBtn.Size = New System.Drawing.Size(32, 32)
         Me.SaveBtn.TabIndex = 57
-        Me.SaveBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.SaveBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.SaveBtn.UserButtonText = ""
         Me.SaveBtn.UserControlEnabled = True
         Me.SaveBtn.UserDisabledPicture = Nothing
@@ -154,7 +154,7 @@ Partial Class MainFrm
         Me.SaveBtn.UserPictureMouseDown = CType(resources.GetObject("SaveBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.SaveBtn.UserPictureMouseOver = CType(resources.GetObject("SaveBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.SaveBtn.UserPictureNormal = CType(resources.GetObject("SaveBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.SaveBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.None
+        Me.SaveBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.None
         Me.SaveBtn.UserTopPicture = Nothing
         '
         'SngDurBtn
@@ -166,7 +166,7 @@ Partial Class MainFrm
         Me.SngDurBtn.Name = "SngDurBtn"
         Me.SngDurBtn.Size = New System.Drawing.Size(32, 32)
         Me.SngDurBtn.TabIndex = 55
-        Me.SngDurBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.SngDurBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.SngDurBtn.UserButtonText = ""
         Me.SngDurBtn.UserControlEnabled = True
         Me.SngDurBtn.UserDisabledPicture = Nothing
@@ -174,7 +174,7 @@ Partial Class MainFrm
         Me.SngDurBtn.UserPictureMouseDown = CType(resources.GetObject("SngDurBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.SngDurBtn.UserPictureMouseOver = CType(resources.GetObject("SngDurBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.SngDurBtn.UserPictureNormal = CType(resources.GetObject("SngDurBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.SngDurBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.SngDurBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.SngDurBtn.UserTopPicture = Nothing
         '
         'SavAsWavBtn
@@ -186,7 +186,7 @@ Partial Class MainFrm
         Me.SavAsWavBtn.Name = "SavAsWavBtn"
         Me.SavAsWavBtn.Size = New System.Drawing.Size(32, 32)
         Me.SavAsWavBtn.TabIndex = 48
-        Me.SavAsWavBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.SavAsWavBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.SavAsWavBtn.UserButtonText = ""
         Me.SavAsWavBtn.UserControlEnabled = True
         Me.SavAsWavBtn.UserDisabledPicture = Nothing
@@ -194,7 +194,7 @@ Partial Class MainFrm
         Me.SavAsWavBtn.UserPictureMouseDown = CType(resources.GetObject("SavAsWavBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.SavAsWavBtn.UserPictureMouseOver = CType(resources.GetObject("SavAsWavBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.SavAsWavBtn.UserPictureNormal = CType(resources.GetObject("SavAsWavBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.SavAsWavBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.SavAsWavBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.SavAsWavBtn.UserTopPicture = Nothing
         '
         'StopBtn
@@ -206,7 +206,7 @@ Partial Class MainFrm
         Me.StopBtn.Name = "StopBtn"
         Me.StopBtn.Size = New System.Drawing.Size(32, 32)
         Me.StopBtn.TabIndex = 51
-        Me.StopBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.StopBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.StopBtn.UserButtonText = ""
         Me.StopBtn.UserControlEnabled = True
         Me.StopBtn.UserDisabledPicture = Nothing
@@ -214,7 +214,7 @@ Partial Class MainFrm
         Me.StopBtn.UserPictureMouseDown = CType(resources.GetObject("StopBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.StopBtn.UserPictureMouseOver = CType(resources.GetObject("StopBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.StopBtn.UserPictureNormal = CType(resources.GetObject("StopBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.StopBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.StopBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.StopBtn.UserTopPicture = Nothing
         '
         'NewSngBtn
@@ -226,7 +226,7 @@ Partial Class MainFrm
         Me.NewSngBtn.Name = "NewSngBtn"
         Me.NewSngBtn.Size = New System.Drawing.Size(32, 32)
         Me.NewSngBtn.TabIndex = 3
-        Me.NewSngBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.NewSngBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.NewSngBtn.UserButtonText = ""
         Me.NewSngBtn.UserControlEnabled = True
         Me.NewSngBtn.UserDisabledPicture = Nothing
@@ -234,7 +234,7 @@ Partial Class MainFrm
         Me.NewSngBtn.UserPictureMouseDown = CType(resources.GetObject("NewSngBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.NewSngBtn.UserPictureMouseOver = CType(resources.GetObject("NewSngBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.NewSngBtn.UserPictureNormal = CType(resources.GetObject("NewSngBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.NewSngBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.NewSngBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.NewSngBtn.UserTopPicture = Nothing
         '
         'OpenBtn
@@ -246,7 +246,7 @@ Partial Class MainFrm
         Me.OpenBtn.Name = "OpenBtn"
         Me.OpenBtn.Size = New System.Drawing.Size(32, 32)
         Me.OpenBtn.TabIndex = 49
-        Me.OpenBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.OpenBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.OpenBtn.UserButtonText = ""
         Me.OpenBtn.UserControlEnabled = True
         Me.OpenBtn.UserDisabledPicture = Nothing
@@ -254,7 +254,7 @@ Partial Class MainFrm
         Me.OpenBtn.UserPictureMouseDown = CType(resources.GetObject("OpenBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.OpenBtn.UserPictureMouseOver = CType(resources.GetObject("OpenBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.OpenBtn.UserPictureNormal = CType(resources.GetObject("OpenBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.OpenBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.OpenBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.OpenBtn.UserTopPicture = Nothing
         '
         'PlySngBtn
@@ -266,7 +266,7 @@ Partial Class MainFrm
         Me.PlySngBtn.Name = "PlySngBtn"
         Me.PlySngBtn.Size = New System.Drawing.Size(32, 32)
         Me.PlySngBtn.TabIndex = 4
-        Me.PlySngBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.PlySngBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.PlySngBtn.UserButtonText = ""
         Me.PlySngBtn.UserControlEnabled = True
         Me.PlySngBtn.UserDisabledPicture = Nothing
@@ -274,7 +274,7 @@ Partial Class MainFrm
         Me.PlySngBtn.UserPictureMouseDown = CType(resources.GetObject("PlySngBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.PlySngBtn.UserPictureMouseOver = CType(resources.GetObject("PlySngBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.PlySngBtn.UserPictureNormal = CType(resources.GetObject("PlySngBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.PlySngBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.PlySngBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.PlySngBtn.UserTopPicture = Nothing
         '
         'SaveAsBtn
@@ -286,7 +286,7 @@ Partial Class MainFrm
         Me.SaveAsBtn.Name = "SaveAsBtn"
         Me.SaveAsBtn.Size = New System.Drawing.Size(32, 32)
         Me.SaveAsBtn.TabIndex = 48
-        Me.SaveAsBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.SaveAsBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.SaveAsBtn.UserButtonText = ""
         Me.SaveAsBtn.UserControlEnabled = True
         Me.SaveAsBtn.UserDisabledPicture = Nothing
@@ -294,7 +294,7 @@ Partial Class MainFrm
         Me.SaveAsBtn.UserPictureMouseDown = CType(resources.GetObject("SaveAsBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.SaveAsBtn.UserPictureMouseOver = CType(resources.GetObject("SaveAsBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.SaveAsBtn.UserPictureNormal = CType(resources.GetObject("SaveAsBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.SaveAsBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.SaveAsBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.SaveAsBtn.UserTopPicture = Nothing
         '
         'MainFrm
@@ -321,24 +321,24 @@ Partial Class MainFrm
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents NewSngBtn As WelvoFen.PrireDex
-    Friend WithEvents PlySngBtn As WelvoFen.PrireDex
-    Friend WithEvents SaveAsBtn As WelvoFen.PrireDex
-    Friend WithEvents OpenBtn As WelvoFen.PrireDex
+    Friend WithEvents NewSngBtn As WelvoFen.PictureButton
+    Friend WithEvents PlySngBtn As WelvoFen.PictureButton
+    Friend WithEvents SaveAsBtn As WelvoFen.PictureButton
+    Friend WithEvents OpenBtn As WelvoFen.PictureButton
     Friend WithEvents SaveProjectDlg As System.Windows.Forms.SaveFileDialog
     Friend WithEvents OpenProjectDlg As System.Windows.Forms.OpenFileDialog
     Friend WithEvents SongPnl As System.Windows.Forms.Panel
     Friend WithEvents SongPic As System.Windows.Forms.PictureBox
     Friend WithEvents ExportWav As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents StopBtn As WelvoFen.PrireDex
+    Friend WithEvents StopBtn As WelvoFen.PictureButton
     Friend WithEvents TopPnl As System.Windows.Forms.Panel
     Friend WithEvents TopPic As System.Windows.Forms.PictureBox
-    Friend WithEvents SngDurBtn As WelvoFen.PrireDex
-    Friend WithEvents SavAsWavBtn As WelvoFen.PrireDex
+    Friend WithEvents SngDurBtn As WelvoFen.PictureButton
+    Friend WithEvents SavAsWavBtn As WelvoFen.PictureButton
     Friend WithEvents OutTrkLbl As System.Windows.Forms.Label
     Friend WithEvents MainToolTip As System.Windows.Forms.ToolTip
     Friend WithEvents DisplayLbl As System.Windows.Forms.Label
-    Friend WithEvents SaveBtn As WelvoFen.PrireDex
-    Friend WithEvents AboutBtn As WelvoFen.PrireDex
+    Friend WithEvents SaveBtn As WelvoFen.PictureButton
+    Friend WithEvents AboutBtn As WelvoFen.PictureButton
 
 End Class

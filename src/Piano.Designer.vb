@@ -63,12 +63,12 @@ Partial Class Piano
         Me.Piano_White_8_Opc = New System.Windows.Forms.PictureBox()
         Me.Piano_White_16_Opc = New System.Windows.Forms.PictureBox()
         Me.Piano_White_14_Opc = New System.Windows.Forms.PictureBox()
-        Me.ScrlRight = New WelvoFen.PrireDex()
-        Me.ScrlLft = New WelvoFen.PrireDex()
-        Me.MovDwnBtn = New WelvoFen.PrireDex()
-        Me.MovUpBtn = New WelvoFen.PrireDex()
-        Me.PinBtn = New WelvoFen.PrireDex()
-        Me.DelBtn = New WelvoFen.PrireDex()
+        Me.ScrlRight = New WelvoFen.PictureButton()
+        Me.ScrlLft = New WelvoFen.PictureButton()
+        Me.MovDwnBtn = New WelvoFen.PictureButton()
+        Me.MovUpBtn = New WelvoFen.PictureButton()
+        Me.PinBtn = New WelvoFen.PictureButton()
+        Me.DelBtn = New WelvoFen.PictureButton()
         Me.PitchMapPnl.SuspendLayout()
         Me.KeyBrdPnl.SuspendLayout()
         CType(Me.KeyBoardPic, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -516,7 +516,7 @@ Partial Class Piano
         Me.ScrlRight.Name = "ScrlRight"
         Me.ScrlRight.Size = New System.Drawing.Size(10, 14)
         Me.ScrlRight.TabIndex = 71
-        Me.ScrlRight.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.ScrlRight.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.ScrlRight.UserButtonText = ""
         Me.ScrlRight.UserControlEnabled = True
         Me.ScrlRight.UserDisabledPicture = Nothing
@@ -524,7 +524,7 @@ Partial Class Piano
         Me.ScrlRight.UserPictureMouseDown = CType(resources.GetObject("ScrlRight.UserPictureMouseDown"), System.Drawing.Image)
         Me.ScrlRight.UserPictureMouseOver = CType(resources.GetObject("ScrlRight.UserPictureMouseOver"), System.Drawing.Image)
         Me.ScrlRight.UserPictureNormal = CType(resources.GetObject("ScrlRight.UserPictureNormal"), System.Drawing.Image)
-        Me.ScrlRight.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.ScrlRight.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.ScrlRight.UserTopPicture = Nothing
         Me.ScrlRight.Visible = False
         '
@@ -537,7 +537,7 @@ Partial Class Piano
         Me.ScrlLft.Name = "ScrlLft"
         Me.ScrlLft.Size = New System.Drawing.Size(10, 14)
         Me.ScrlLft.TabIndex = 62
-        Me.ScrlLft.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.ScrlLft.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.ScrlLft.UserButtonText = ""
         Me.ScrlLft.UserControlEnabled = True
         Me.ScrlLft.UserDisabledPicture = Nothing
@@ -545,7 +545,7 @@ Partial Class Piano
         Me.ScrlLft.UserPictureMouseDown = CType(resources.GetObject("ScrlLft.UserPictureMouseDown"), System.Drawing.Image)
         Me.ScrlLft.UserPictureMouseOver = CType(resources.GetObject("ScrlLft.UserPictureMouseOver"), System.Drawing.Image)
         Me.ScrlLft.UserPictureNormal = CType(resources.GetObject("ScrlLft.UserPictureNormal"), System.Drawing.Image)
-        Me.ScrlLft.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.ScrlLft.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.ScrlLft.UserTopPicture = Nothing
         Me.ScrlLft.Visible = False
         '
@@ -558,7 +558,7 @@ Partial Class Piano
         Me.MovDwnBtn.Name = "MovDwnBtn"
         Me.MovDwnBtn.Size = New System.Drawing.Size(17, 14)
         Me.MovDwnBtn.TabIndex = 57
-        Me.MovDwnBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.MovDwnBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.MovDwnBtn.UserButtonText = ""
         Me.MovDwnBtn.UserControlEnabled = True
         Me.MovDwnBtn.UserDisabledPicture = Nothing
@@ -566,7 +566,7 @@ Partial Class Piano
         Me.MovDwnBtn.UserPictureMouseDown = CType(resources.GetObject("MovDwnBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.MovDwnBtn.UserPictureMouseOver = CType(resources.GetObject("MovDwnBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.MovDwnBtn.UserPictureNormal = CType(resources.GetObject("MovDwnBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.MovDwnBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchImage
+        Me.MovDwnBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchImage
         Me.MovDwnBtn.UserTopPicture = Nothing
         '
         'MovUpBtn
@@ -578,7 +578,7 @@ Partial Class Piano
         Me.MovUpBtn.Name = "MovUpBtn"
         Me.MovUpBtn.Size = New System.Drawing.Size(17, 14)
         Me.MovUpBtn.TabIndex = 56
-        Me.MovUpBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.MovUpBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.MovUpBtn.UserButtonText = ""
         Me.MovUpBtn.UserControlEnabled = True
         Me.MovUpBtn.UserDisabledPicture = Nothing
@@ -586,7 +586,7 @@ Partial Class Piano
         Me.MovUpBtn.UserPictureMouseDown = CType(resources.GetObject("MovUpBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.MovUpBtn.UserPictureMouseOver = CType(resources.GetObject("MovUpBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.MovUpBtn.UserPictureNormal = CType(resources.GetObject("MovUpBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.MovUpBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchImage
+        Me.MovUpBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchImage
         Me.MovUpBtn.UserTopPicture = Nothing
         '
         'PinBtn
@@ -598,7 +598,7 @@ Partial Class Piano
         Me.PinBtn.Name = "PinBtn"
         Me.PinBtn.Size = New System.Drawing.Size(16, 16)
         Me.PinBtn.TabIndex = 63
-        Me.PinBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.PinBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.PinBtn.UserButtonText = ""
         Me.PinBtn.UserControlEnabled = True
         Me.PinBtn.UserDisabledPicture = Nothing
@@ -606,7 +606,7 @@ Partial Class Piano
         Me.PinBtn.UserPictureMouseDown = Nothing
         Me.PinBtn.UserPictureMouseOver = Nothing
         Me.PinBtn.UserPictureNormal = CType(resources.GetObject("PinBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.PinBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.None
+        Me.PinBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.None
         Me.PinBtn.UserTopPicture = Nothing
         '
         'DelBtn
@@ -618,7 +618,7 @@ Partial Class Piano
         Me.DelBtn.Name = "DelBtn"
         Me.DelBtn.Size = New System.Drawing.Size(16, 16)
         Me.DelBtn.TabIndex = 62
-        Me.DelBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.DelBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.DelBtn.UserButtonText = ""
         Me.DelBtn.UserControlEnabled = True
         Me.DelBtn.UserDisabledPicture = Nothing
@@ -626,7 +626,7 @@ Partial Class Piano
         Me.DelBtn.UserPictureMouseDown = Nothing
         Me.DelBtn.UserPictureMouseOver = Nothing
         Me.DelBtn.UserPictureNormal = CType(resources.GetObject("DelBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.DelBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.None
+        Me.DelBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.None
         Me.DelBtn.UserTopPicture = Nothing
         '
         'Piano
@@ -733,8 +733,8 @@ Partial Class Piano
     Friend WithEvents DelPic As System.Windows.Forms.PictureBox
     Friend WithEvents BeatPinedPicNormal As System.Windows.Forms.PictureBox
     Friend WithEvents DelPinPnl As System.Windows.Forms.Panel
-    Friend WithEvents DelBtn As WelvoFen.PrireDex
-    Friend WithEvents PinBtn As WelvoFen.PrireDex
+    Friend WithEvents DelBtn As WelvoFen.PictureButton
+    Friend WithEvents PinBtn As WelvoFen.PictureButton
     Friend WithEvents DelDwnPic As System.Windows.Forms.PictureBox
     Friend WithEvents DelUpPic As System.Windows.Forms.PictureBox
     Friend WithEvents BeatPinedPicDown As System.Windows.Forms.PictureBox
@@ -746,13 +746,13 @@ Partial Class Piano
     Friend WithEvents DrgLeftPic As System.Windows.Forms.PictureBox
     Friend WithEvents DragRightPic As System.Windows.Forms.PictureBox
     Friend WithEvents MidImg As System.Windows.Forms.PictureBox
-    Friend WithEvents ScrlRight As WelvoFen.PrireDex
-    Friend WithEvents ScrlLft As WelvoFen.PrireDex
+    Friend WithEvents ScrlRight As WelvoFen.PictureButton
+    Friend WithEvents ScrlLft As WelvoFen.PictureButton
     Friend WithEvents DrgLftPinnedPic As System.Windows.Forms.PictureBox
     Friend WithEvents PianoMapImage As System.Windows.Forms.PictureBox
     Friend WithEvents BeatsNumImage As System.Windows.Forms.PictureBox
-    Friend WithEvents MovUpBtn As WelvoFen.PrireDex
-    Friend WithEvents MovDwnBtn As WelvoFen.PrireDex
+    Friend WithEvents MovUpBtn As WelvoFen.PictureButton
+    Friend WithEvents MovDwnBtn As WelvoFen.PictureButton
     Friend WithEvents Piano_White_12_Opc As System.Windows.Forms.PictureBox
     Friend WithEvents WholeWhite_Opc As System.Windows.Forms.PictureBox
     Friend WithEvents Piano_Black_Opc As System.Windows.Forms.PictureBox

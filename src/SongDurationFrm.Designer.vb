@@ -25,8 +25,8 @@ Partial Class SongDurationFrm
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SongDurationFrm))
         Me.SelDurLbl = New System.Windows.Forms.Label()
         Me.SelDurLst = New System.Windows.Forms.ComboBox()
-        Me.CancelBtn = New WelvoFen.PrireDex()
-        Me.OkBtn = New WelvoFen.PrireDex()
+        Me.CancelBtn = New WelvoFen.PictureButton()
+        Me.OkBtn = New WelvoFen.PictureButton()
         Me.SuspendLayout()
         '
         'SelDurLbl
@@ -63,7 +63,7 @@ Partial Class SongDurationFrm
         Me.CancelBtn.Name = "CancelBtn"
         Me.CancelBtn.Size = New System.Drawing.Size(66, 26)
         Me.CancelBtn.TabIndex = 2
-        Me.CancelBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.CancelBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.CancelBtn.UserButtonText = "Cancel"
         Me.CancelBtn.UserControlEnabled = True
         Me.CancelBtn.UserDisabledPicture = Nothing
@@ -71,7 +71,7 @@ Partial Class SongDurationFrm
         Me.CancelBtn.UserPictureMouseDown = CType(resources.GetObject("CancelBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.CancelBtn.UserPictureMouseOver = CType(resources.GetObject("CancelBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.CancelBtn.UserPictureNormal = CType(resources.GetObject("CancelBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.CancelBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.CancelBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.CancelBtn.UserTopPicture = Nothing
         '
         'OkBtn
@@ -86,7 +86,7 @@ Partial Class SongDurationFrm
         Me.OkBtn.Name = "OkBtn"
         Me.OkBtn.Size = New System.Drawing.Size(66, 26)
         Me.OkBtn.TabIndex = 2
-        Me.OkBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.OkBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.OkBtn.UserButtonText = "Ok"
         Me.OkBtn.UserControlEnabled = True
         Me.OkBtn.UserDisabledPicture = Nothing
@@ -94,7 +94,7 @@ Partial Class SongDurationFrm
         Me.OkBtn.UserPictureMouseDown = CType(resources.GetObject("OkBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.OkBtn.UserPictureMouseOver = CType(resources.GetObject("OkBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.OkBtn.UserPictureNormal = CType(resources.GetObject("OkBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.OkBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.OkBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.OkBtn.UserTopPicture = Nothing
         '
         'SongDurationFrm
@@ -120,7 +120,7 @@ Partial Class SongDurationFrm
 
     End Sub
     Friend WithEvents SelDurLbl As System.Windows.Forms.Label
-    Friend WithEvents OkBtn As WelvoFen.PrireDex
-    Friend WithEvents CancelBtn As WelvoFen.PrireDex
+    Friend WithEvents OkBtn As WelvoFen.PictureButton
+    Friend WithEvents CancelBtn As WelvoFen.PictureButton
     Friend WithEvents SelDurLst As System.Windows.Forms.ComboBox
 End Class

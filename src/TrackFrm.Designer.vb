@@ -61,16 +61,16 @@ Partial Class TrackFrm
         Me.TrkOffUp = New System.Windows.Forms.PictureBox
         Me.TrkOffDwn = New System.Windows.Forms.PictureBox
         Me.PtnBlkCpyHilit = New System.Windows.Forms.PictureBox
-        Me.DelPtnBlkBtn = New WelvoFen.PrireDex
-        Me.TrkOnOffBtn = New WelvoFen.PrireDex
-        Me.AddAudTrk = New WelvoFen.PrireDex
-        Me.TrkMoveUp = New WelvoFen.PrireDex
-        Me.TrkMoveDown = New WelvoFen.PrireDex
-        Me.TrkMovRght = New WelvoFen.PrireDex
-        Me.TrkMovLft = New WelvoFen.PrireDex
-        Me.DelTrkBtn = New WelvoFen.PrireDex
-        Me.PlayTrkBtn = New WelvoFen.PrireDex
-        Me.AddTrkBtn = New WelvoFen.PrireDex
+        Me.DelPtnBlkBtn = New WelvoFen.PictureButton
+        Me.TrkOnOffBtn = New WelvoFen.PictureButton
+        Me.AddAudTrk = New WelvoFen.PictureButton
+        Me.TrkMoveUp = New WelvoFen.PictureButton
+        Me.TrkMoveDown = New WelvoFen.PictureButton
+        Me.TrkMovRght = New WelvoFen.PictureButton
+        Me.TrkMovLft = New WelvoFen.PictureButton
+        Me.DelTrkBtn = New WelvoFen.PictureButton
+        Me.PlayTrkBtn = New WelvoFen.PictureButton
+        Me.AddTrkBtn = New WelvoFen.PictureButton
         Me.AudioTrackImage = New System.Windows.Forms.PictureBox
         Me.TrackPnl.SuspendLayout()
         CType(Me.PanSliderPic, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -481,7 +481,7 @@ Partial Class TrackFrm
         Me.DelPtnBlkBtn.Name = "DelPtnBlkBtn"
         Me.DelPtnBlkBtn.Size = New System.Drawing.Size(16, 16)
         Me.DelPtnBlkBtn.TabIndex = 68
-        Me.DelPtnBlkBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.DelPtnBlkBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.DelPtnBlkBtn.UserButtonText = ""
         Me.DelPtnBlkBtn.UserControlEnabled = True
         Me.DelPtnBlkBtn.UserDisabledPicture = Nothing
@@ -489,7 +489,7 @@ Partial Class TrackFrm
         Me.DelPtnBlkBtn.UserPictureMouseDown = CType(resources.GetObject("DelPtnBlkBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.DelPtnBlkBtn.UserPictureMouseOver = CType(resources.GetObject("DelPtnBlkBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.DelPtnBlkBtn.UserPictureNormal = CType(resources.GetObject("DelPtnBlkBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.DelPtnBlkBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchImage
+        Me.DelPtnBlkBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchImage
         Me.DelPtnBlkBtn.UserTopPicture = Nothing
         '
         'TrkOnOffBtn
@@ -501,7 +501,7 @@ Partial Class TrackFrm
         Me.TrkOnOffBtn.Name = "TrkOnOffBtn"
         Me.TrkOnOffBtn.Size = New System.Drawing.Size(18, 18)
         Me.TrkOnOffBtn.TabIndex = 73
-        Me.TrkOnOffBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.TrkOnOffBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.TrkOnOffBtn.UserButtonText = ""
         Me.TrkOnOffBtn.UserControlEnabled = True
         Me.TrkOnOffBtn.UserDisabledPicture = Nothing
@@ -509,7 +509,7 @@ Partial Class TrackFrm
         Me.TrkOnOffBtn.UserPictureMouseDown = Nothing
         Me.TrkOnOffBtn.UserPictureMouseOver = Nothing
         Me.TrkOnOffBtn.UserPictureNormal = CType(resources.GetObject("TrkOnOffBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.TrkOnOffBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchImage
+        Me.TrkOnOffBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchImage
         Me.TrkOnOffBtn.UserTopPicture = Nothing
         Me.TrkOnOffBtn.Visible = False
         '
@@ -523,7 +523,7 @@ Partial Class TrackFrm
         Me.AddAudTrk.Name = "AddAudTrk"
         Me.AddAudTrk.Size = New System.Drawing.Size(102, 27)
         Me.AddAudTrk.TabIndex = 72
-        Me.AddAudTrk.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.AddAudTrk.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.AddAudTrk.UserButtonText = "Add Audio Track"
         Me.AddAudTrk.UserControlEnabled = True
         Me.AddAudTrk.UserDisabledPicture = Nothing
@@ -531,7 +531,7 @@ Partial Class TrackFrm
         Me.AddAudTrk.UserPictureMouseDown = CType(resources.GetObject("AddAudTrk.UserPictureMouseDown"), System.Drawing.Image)
         Me.AddAudTrk.UserPictureMouseOver = CType(resources.GetObject("AddAudTrk.UserPictureMouseOver"), System.Drawing.Image)
         Me.AddAudTrk.UserPictureNormal = CType(resources.GetObject("AddAudTrk.UserPictureNormal"), System.Drawing.Image)
-        Me.AddAudTrk.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchImage
+        Me.AddAudTrk.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchImage
         Me.AddAudTrk.UserTopPicture = Nothing
         '
         'TrkMoveUp
@@ -543,7 +543,7 @@ Partial Class TrackFrm
         Me.TrkMoveUp.Name = "TrkMoveUp"
         Me.TrkMoveUp.Size = New System.Drawing.Size(20, 20)
         Me.TrkMoveUp.TabIndex = 69
-        Me.TrkMoveUp.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.TrkMoveUp.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.TrkMoveUp.UserButtonText = ""
         Me.TrkMoveUp.UserControlEnabled = True
         Me.TrkMoveUp.UserDisabledPicture = Nothing
@@ -551,7 +551,7 @@ Partial Class TrackFrm
         Me.TrkMoveUp.UserPictureMouseDown = CType(resources.GetObject("TrkMoveUp.UserPictureMouseDown"), System.Drawing.Image)
         Me.TrkMoveUp.UserPictureMouseOver = CType(resources.GetObject("TrkMoveUp.UserPictureMouseOver"), System.Drawing.Image)
         Me.TrkMoveUp.UserPictureNormal = CType(resources.GetObject("TrkMoveUp.UserPictureNormal"), System.Drawing.Image)
-        Me.TrkMoveUp.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.TrkMoveUp.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.TrkMoveUp.UserTopPicture = Nothing
         '
         'TrkMoveDown
@@ -563,7 +563,7 @@ Partial Class TrackFrm
         Me.TrkMoveDown.Name = "TrkMoveDown"
         Me.TrkMoveDown.Size = New System.Drawing.Size(20, 20)
         Me.TrkMoveDown.TabIndex = 69
-        Me.TrkMoveDown.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.TrkMoveDown.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.TrkMoveDown.UserButtonText = ""
         Me.TrkMoveDown.UserControlEnabled = True
         Me.TrkMoveDown.UserDisabledPicture = Nothing
@@ -571,7 +571,7 @@ Partial Class TrackFrm
         Me.TrkMoveDown.UserPictureMouseDown = CType(resources.GetObject("TrkMoveDown.UserPictureMouseDown"), System.Drawing.Image)
         Me.TrkMoveDown.UserPictureMouseOver = CType(resources.GetObject("TrkMoveDown.UserPictureMouseOver"), System.Drawing.Image)
         Me.TrkMoveDown.UserPictureNormal = CType(resources.GetObject("TrkMoveDown.UserPictureNormal"), System.Drawing.Image)
-        Me.TrkMoveDown.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.TrkMoveDown.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.TrkMoveDown.UserTopPicture = Nothing
         '
         'TrkMovRght
@@ -583,7 +583,7 @@ Partial Class TrackFrm
         Me.TrkMovRght.Name = "TrkMovRght"
         Me.TrkMovRght.Size = New System.Drawing.Size(20, 20)
         Me.TrkMovRght.TabIndex = 69
-        Me.TrkMovRght.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.TrkMovRght.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.TrkMovRght.UserButtonText = ""
         Me.TrkMovRght.UserControlEnabled = True
         Me.TrkMovRght.UserDisabledPicture = Nothing
@@ -591,7 +591,7 @@ Partial Class TrackFrm
         Me.TrkMovRght.UserPictureMouseDown = CType(resources.GetObject("TrkMovRght.UserPictureMouseDown"), System.Drawing.Image)
         Me.TrkMovRght.UserPictureMouseOver = CType(resources.GetObject("TrkMovRght.UserPictureMouseOver"), System.Drawing.Image)
         Me.TrkMovRght.UserPictureNormal = CType(resources.GetObject("TrkMovRght.UserPictureNormal"), System.Drawing.Image)
-        Me.TrkMovRght.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.TrkMovRght.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.TrkMovRght.UserTopPicture = Nothing
         '
         'TrkMovLft
@@ -603,7 +603,7 @@ Partial Class TrackFrm
         Me.TrkMovLft.Name = "TrkMovLft"
         Me.TrkMovLft.Size = New System.Drawing.Size(20, 20)
         Me.TrkMovLft.TabIndex = 68
-        Me.TrkMovLft.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.TrkMovLft.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.TrkMovLft.UserButtonText = ""
         Me.TrkMovLft.UserControlEnabled = True
         Me.TrkMovLft.UserDisabledPicture = Nothing
@@ -611,7 +611,7 @@ Partial Class TrackFrm
         Me.TrkMovLft.UserPictureMouseDown = CType(resources.GetObject("TrkMovLft.UserPictureMouseDown"), System.Drawing.Image)
         Me.TrkMovLft.UserPictureMouseOver = CType(resources.GetObject("TrkMovLft.UserPictureMouseOver"), System.Drawing.Image)
         Me.TrkMovLft.UserPictureNormal = CType(resources.GetObject("TrkMovLft.UserPictureNormal"), System.Drawing.Image)
-        Me.TrkMovLft.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchObject
+        Me.TrkMovLft.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchObject
         Me.TrkMovLft.UserTopPicture = Nothing
         '
         'DelTrkBtn
@@ -623,7 +623,7 @@ Partial Class TrackFrm
         Me.DelTrkBtn.Name = "DelTrkBtn"
         Me.DelTrkBtn.Size = New System.Drawing.Size(16, 16)
         Me.DelTrkBtn.TabIndex = 67
-        Me.DelTrkBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.DelTrkBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.DelTrkBtn.UserButtonText = ""
         Me.DelTrkBtn.UserControlEnabled = True
         Me.DelTrkBtn.UserDisabledPicture = Nothing
@@ -631,7 +631,7 @@ Partial Class TrackFrm
         Me.DelTrkBtn.UserPictureMouseDown = CType(resources.GetObject("DelTrkBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.DelTrkBtn.UserPictureMouseOver = CType(resources.GetObject("DelTrkBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.DelTrkBtn.UserPictureNormal = CType(resources.GetObject("DelTrkBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.DelTrkBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchImage
+        Me.DelTrkBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchImage
         Me.DelTrkBtn.UserTopPicture = Nothing
         Me.DelTrkBtn.Visible = False
         '
@@ -644,7 +644,7 @@ Partial Class TrackFrm
         Me.PlayTrkBtn.Name = "PlayTrkBtn"
         Me.PlayTrkBtn.Size = New System.Drawing.Size(16, 16)
         Me.PlayTrkBtn.TabIndex = 66
-        Me.PlayTrkBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.PlayTrkBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.PlayTrkBtn.UserButtonText = ""
         Me.PlayTrkBtn.UserControlEnabled = True
         Me.PlayTrkBtn.UserDisabledPicture = Nothing
@@ -652,7 +652,7 @@ Partial Class TrackFrm
         Me.PlayTrkBtn.UserPictureMouseDown = CType(resources.GetObject("PlayTrkBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.PlayTrkBtn.UserPictureMouseOver = CType(resources.GetObject("PlayTrkBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.PlayTrkBtn.UserPictureNormal = CType(resources.GetObject("PlayTrkBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.PlayTrkBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.None
+        Me.PlayTrkBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.None
         Me.PlayTrkBtn.UserTopPicture = Nothing
         Me.PlayTrkBtn.Visible = False
         '
@@ -665,7 +665,7 @@ Partial Class TrackFrm
         Me.AddTrkBtn.Name = "AddTrkBtn"
         Me.AddTrkBtn.Size = New System.Drawing.Size(27, 27)
         Me.AddTrkBtn.TabIndex = 2
-        Me.AddTrkBtn.UserButtonPressType = WelvoFen.PrireDex.ButtonPressType.NormalButton
+        Me.AddTrkBtn.UserButtonPressType = WelvoFen.PictureButton.ButtonPressType.NormalButton
         Me.AddTrkBtn.UserButtonText = ""
         Me.AddTrkBtn.UserControlEnabled = True
         Me.AddTrkBtn.UserDisabledPicture = Nothing
@@ -673,7 +673,7 @@ Partial Class TrackFrm
         Me.AddTrkBtn.UserPictureMouseDown = CType(resources.GetObject("AddTrkBtn.UserPictureMouseDown"), System.Drawing.Image)
         Me.AddTrkBtn.UserPictureMouseOver = CType(resources.GetObject("AddTrkBtn.UserPictureMouseOver"), System.Drawing.Image)
         Me.AddTrkBtn.UserPictureNormal = CType(resources.GetObject("AddTrkBtn.UserPictureNormal"), System.Drawing.Image)
-        Me.AddTrkBtn.UserPictureSizeMode = WelvoFen.PrireDex.PictureStretchMode.StretchImage
+        Me.AddTrkBtn.UserPictureSizeMode = WelvoFen.PictureButton.PictureStretchMode.StretchImage
         Me.AddTrkBtn.UserTopPicture = Nothing
         '
         'AudioTrackImage
@@ -761,17 +761,17 @@ Partial Class TrackFrm
     End Sub
     Friend WithEvents TrackPnl As System.Windows.Forms.Panel
     Friend WithEvents TrackPic As System.Windows.Forms.PictureBox
-    Friend WithEvents AddTrkBtn As WelvoFen.PrireDex
+    Friend WithEvents AddTrkBtn As WelvoFen.PictureButton
     Friend WithEvents PlayTrkPic As System.Windows.Forms.PictureBox
     Friend WithEvents DelTrkPic As System.Windows.Forms.PictureBox
-    Friend WithEvents DelTrkBtn As WelvoFen.PrireDex
-    Friend WithEvents PlayTrkBtn As WelvoFen.PrireDex
+    Friend WithEvents DelTrkBtn As WelvoFen.PictureButton
+    Friend WithEvents PlayTrkBtn As WelvoFen.PictureButton
     Friend WithEvents PtnBlkPic As System.Windows.Forms.PictureBox
-    Friend WithEvents DelPtnBlkBtn As WelvoFen.PrireDex
-    Friend WithEvents TrkMovRght As WelvoFen.PrireDex
-    Friend WithEvents TrkMovLft As WelvoFen.PrireDex
-    Friend WithEvents TrkMoveUp As WelvoFen.PrireDex
-    Friend WithEvents TrkMoveDown As WelvoFen.PrireDex
+    Friend WithEvents DelPtnBlkBtn As WelvoFen.PictureButton
+    Friend WithEvents TrkMovRght As WelvoFen.PictureButton
+    Friend WithEvents TrkMovLft As WelvoFen.PictureButton
+    Friend WithEvents TrkMoveUp As WelvoFen.PictureButton
+    Friend WithEvents TrkMoveDown As WelvoFen.PictureButton
     Friend WithEvents TrkHScrlPic As System.Windows.Forms.PictureBox
     Friend WithEvents TrkVScrlPic As System.Windows.Forms.PictureBox
     Friend WithEvents HScrlMidPic As System.Windows.Forms.PictureBox
@@ -791,9 +791,9 @@ Partial Class TrackFrm
     Friend WithEvents HscrllMidLineImg As System.Windows.Forms.PictureBox
     Friend WithEvents TrkAddLbl As System.Windows.Forms.Label
     Friend WithEvents PtnBlkMnu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents AddAudTrk As WelvoFen.PrireDex
+    Friend WithEvents AddAudTrk As WelvoFen.PictureButton
     Friend WithEvents FileOpenAddAudTrk As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents TrkOnOffBtn As WelvoFen.PrireDex
+    Friend WithEvents TrkOnOffBtn As WelvoFen.PictureButton
     Friend WithEvents TrkVolPic As System.Windows.Forms.PictureBox
     Friend WithEvents VolSliderPic As System.Windows.Forms.PictureBox
     Friend WithEvents VolLbl As System.Windows.Forms.Label

@@ -20,9 +20,9 @@ Public Class StartTests
         Gui.Run(Sub()
                     Dim Normal As New Bitmap(4, 4), Down As New Bitmap(4, 4)
                     ' A pressed select button shows its down picture; a normal button shows its normal one.
-                    Dim Selected As New PrireDex With {.UserPictureNormal = Normal, .UserPictureMouseDown = Down,
-                                                       .UserButtonPressType = PrireDex.ButtonPressType.SelectButtton, .UserIsButtonPressed = True}
-                    Dim Plain As New PrireDex With {.UserPictureNormal = Normal, .UserPictureMouseDown = Down, .UserIsButtonPressed = True}
+                    Dim Selected As New PictureButton With {.UserPictureNormal = Normal, .UserPictureMouseDown = Down,
+                                                       .UserButtonPressType = PictureButton.ButtonPressType.SelectButtton, .UserIsButtonPressed = True}
+                    Dim Plain As New PictureButton With {.UserPictureNormal = Normal, .UserPictureMouseDown = Down, .UserIsButtonPressed = True}
                     Using Host As New Form()
                         Host.Controls.AddRange({Selected, Plain})
                         Host.Show()

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class PrireDex
+Partial Class PictureButton
     Inherits System.Windows.Forms.UserControl
 
     'UserControl overrides dispose to clean up the component list.
@@ -36,13 +36,13 @@ Partial Class PrireDex
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.Label1.Visible = False
         '
-        'PrireDex
+        'PictureButton
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.Transparent
         Me.Controls.Add(Me.Label1)
-        Me.Name = "PrireDex"
+        Me.Name = "PictureButton"
         Me.Size = New System.Drawing.Size(127, 42)
         Me.ResumeLayout(False)
 

@@ -2,7 +2,7 @@
 ''' Makes ClickUser the event the designer wires up when the control is double-clicked.
 ''' </summary>
 <System.ComponentModel.DefaultEvent("ClickUser")> _
-Public Class PrireDex
+Public Class PictureButton
 
 #Region "Enums"
 
@@ -43,7 +43,7 @@ Public Class PrireDex
 #Region "Private Methods"
 
 
-    Private Sub PrireDex_Load(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub PictureButton_Load(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles MyBase.Load
 
         ' Keeps the label at the origin, so with the Resize sizing it covers the whole control.
@@ -67,7 +67,7 @@ Public Class PrireDex
     End Sub
 
     'handle the press of the mouse button down
-    Private Sub PrireDex_MouseDown(ByVal sender As Object, _
+    Private Sub PictureButton_MouseDown(ByVal sender As Object, _
                                    ByVal e As System.Windows.Forms.MouseEventArgs) _
                                    Handles Me.MouseDown, Label1.MouseDown
         ' This flag is separate from Control.Enabled. The control stays enabled and still gets
@@ -82,7 +82,7 @@ Public Class PrireDex
     End Sub
 
     'handle mouse release
-    Private Sub PrireDex_MouseUp(ByVal sender As Object, _
+    Private Sub PictureButton_MouseUp(ByVal sender As Object, _
                                  ByVal e As System.Windows.Forms.MouseEventArgs) _
                                  Handles Me.MouseUp, Label1.MouseUp
         If LocalControlEnabled = False Then Exit Sub
@@ -98,7 +98,7 @@ Public Class PrireDex
     End Sub
 
     'handle the mouse rollover enter
-    Private Sub PrireDex_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub PictureButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles Me.MouseEnter, Label1.MouseEnter
         If LocalControlEnabled = False Then Exit Sub
 
@@ -108,7 +108,7 @@ Public Class PrireDex
     End Sub
 
     'handle the mouse rollover leave
-    Private Sub PrireDex_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub PictureButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles Me.MouseLeave, Label1.MouseLeave
 
         If LocalControlEnabled = False Then Exit Sub
@@ -120,7 +120,7 @@ Public Class PrireDex
     End Sub
 
     'handle the click
-    Private Sub PrireDex_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub PictureButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles Me.Click, Label1.Click
 
         If LocalControlEnabled = False Then Exit Sub
@@ -128,7 +128,7 @@ Public Class PrireDex
     End Sub
 
     'handle mouse move
-    Private Sub PrireDex_MouseMove(ByVal sender As Object, _
+    Private Sub PictureButton_MouseMove(ByVal sender As Object, _
                                    ByVal e As System.Windows.Forms.MouseEventArgs) _
                                    Handles Me.MouseMove, Label1.MouseMove
 
@@ -137,7 +137,7 @@ Public Class PrireDex
     End Sub
 
 
-    Private Sub PrireDex_Resize(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub PictureButton_Resize(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles Me.Resize
         'align the label with the size of the user control
         Label1.Width = Me.Width
@@ -309,7 +309,7 @@ Public Class PrireDex
 
     End Sub
 
-    Private Sub PrireDex_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseHover
+    Private Sub PictureButton_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseHover
 
     End Sub
 End Class
