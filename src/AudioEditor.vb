@@ -6,7 +6,7 @@ Public Class AudioEditor
     Private Sub PlayAudioBtn_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlayAudioBtn.ClickUser
         CallObject(226, Len(PlayAudioBtn.Tag), PlayAudioBtn.Tag)
     End Sub
-    Private Sub PrireDex1_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopBtn.ClickUser
+    Private Sub StopBtn_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles StopBtn.ClickUser
         CallObject(216)
     End Sub
 

@@ -322,7 +322,7 @@ Public Class ChannelFrm
 
     End Sub
 
-    Private Sub PrireDex1_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlayPtn.ClickUser
+    Private Sub PlayPtn_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlayPtn.ClickUser
         CallObject(121)
     End Sub
 
@@ -363,7 +363,7 @@ Public Class ChannelFrm
 
     End Sub
 
-    Private Sub DelChnlBtn_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DelCurChnlBtn.MouseDown
+    Private Sub DelCurChnlBtn_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DelCurChnlBtn.MouseDown
 
     End Sub
 

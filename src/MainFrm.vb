@@ -236,7 +236,7 @@ UpdateScre:
         ChannelFrm.ResizeChnlImg()
         ChannelFrm.DrawChannels()
     End Sub
-    Private Sub PrireDex1_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewSngBtn.ClickUser
+    Private Sub NewSngBtn_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewSngBtn.ClickUser
 
         Dim resp As MsgBoxResult = MsgBox("Do you want to save the project?", MsgBoxStyle.YesNoCancel, "IxbeLioBeatStudioJunior")
         ' Cancel, here or in the file dialog, keeps the current song.
@@ -260,7 +260,7 @@ UpdateScre:
 
     End Sub
 
-    Private Sub PrireDex2_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlySngBtn.ClickUser
+    Private Sub PlySngBtn_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlySngBtn.ClickUser
         CallObject(213)
 
     End Sub
@@ -275,12 +275,12 @@ UpdateScre:
 
     End Sub
 
-    Private Sub SaveBtn_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveAsBtn.ClickUser
+    Private Sub SaveAsBtn_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveAsBtn.ClickUser
         Me.SaveProjectDlg.Filter = "BeatStudio Project (*.Bsp) | *.Bsp"
         Me.SaveProjectDlg.ShowDialog()
     End Sub
 
-    Private Sub PrireDex3_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenBtn.ClickUser
+    Private Sub OpenBtn_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenBtn.ClickUser
         OpenProjectDlg.Filter = ("BeatStudio Project (*.Bsp)|*.Bsp")
         OpenProjectDlg.ShowDialog()
     End Sub
@@ -317,7 +317,7 @@ OpenFile:
 
     End Sub
 
-    Private Sub SavAsWav_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles SavAsWavBtn.ClickUser
+    Private Sub SavAsWavBtn_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles SavAsWavBtn.ClickUser
 
         ExportWav.Filter = "Wave Files (*.wav) | *.wav"
         ExportWav.ShowDialog()
@@ -342,7 +342,7 @@ OpenFile:
         SongDurationFrm.ShowDialog()
     End Sub
 
-    Private Sub SaveBtn_ClickUser_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveBtn.ClickUser
+    Private Sub SaveBtn_ClickUser(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveBtn.ClickUser
         ' With no remembered name, Save behaves like Save As.
         If SaveProjectDlg.FileName = "" Then
             Me.SaveProjectDlg.Filter = "BeatStudio Project (*.Bsp) | *.Bsp"

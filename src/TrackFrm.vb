@@ -837,11 +837,11 @@ Partial Public Class TrackFrm
 
     End Sub
 
-    Private Sub DelPic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DelTrkPic.Click
+    Private Sub DelTrkPic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DelTrkPic.Click
 
     End Sub
 
-    Private Sub PlayPic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayTrkPic.Click
+    Private Sub PlayTrkPic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayTrkPic.Click
     End Sub
 
     Private Sub TrackPic_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrackPic.MouseMove
