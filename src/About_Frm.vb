@@ -61,7 +61,7 @@ Public Class About_Frm
 
     ' --- Initialize private variables
 
-    VersionLbl.Text = "Feb 2011".ToString
+    VersionLbl.Text = "Feb 2011"
     ' Hides the selection highlight whenever the read-only box loses focus.
     CopyrightTxtBx.HideSelection = True
 

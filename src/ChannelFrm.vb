@@ -145,7 +145,7 @@ Public Class ChannelFrm
             ' Strips are 35 pixels apart starting at 5. CurChnlLeftPicWdth stays 0 until the
             ' active channel is drawn, then pushes every later strip down.
             ChnlDrawTop = 5 + CurChannel * (ChannelHt + 5) + CurChnlLeftPicWdth
-            NoOFItems = Val(SoundNo) * 38
+            NoOFItems = SoundNo * 38
             ChnlDrawCnt = ChannelHt
             If CurChannel = ActiveChannel Then
                 DelCurChnlBtn.Parent = CurChnlPrptyPic

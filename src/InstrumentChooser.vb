@@ -295,11 +295,11 @@ Public Class InstrumentChooser
         InTypeImg = New Bitmap(PopUpInstrPic.Width, PopUpInstrPic.Height)
         Graphic = Graphics.FromImage(InTypeImg)
         InstrImageBrush = _
-        New SolidBrush(Color.FromArgb(CType(255, Byte), CType(0, Byte), CType(255, Byte), CType(255, Byte)))
+        New SolidBrush(Color.FromArgb(255, 0, 255, 255))
         ' Alpha is 0, so this fill leaves the new bitmap transparent, and PopUpInstrPic's back
         ' color shows wherever nothing is drawn.
         FullBackGrndBrush = _
-        New SolidBrush(Color.FromArgb(CType(0, Byte), CType(74, Byte), CType(74, Byte), CType(74, Byte)))
+        New SolidBrush(Color.FromArgb(0, 74, 74, 74))
         Graphic.FillRectangle(FullBackGrndBrush, 0, 0, InTypeImg.Width, InTypeImg.Height)
         InstrPos = 0
         PointerFor = 0
@@ -717,8 +717,6 @@ Public Class InstrumentChooser
     End Sub
 
     Private Sub ChsInstrTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChsInstrTimer.Tick
-        Dim R As New Random()
-
         B = Not B
         InstrumentChoosenGph.DrawImage(CategoryImg.Image, 0, 0, InstrumentChoosenPic.Width, CategoryImg.Height)
         InstrumentChoosenGph.DrawImage(InstrumentImg.Image, 0, CategoryImg.Height, InstrumentChoosenPic.Width, InstrumentImg.Height)

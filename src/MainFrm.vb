@@ -14,7 +14,6 @@ Public Class MainFrm
             ' A minimized window has no useful bounds, so the next start opens maximized instead.
             BeatStudioRegKey.SetValue("WinState", "Maximized")
         End If
-Code1:
         Select Case MsgBox("Do you want to save the project?", MsgBoxStyle.YesNoCancel)
             Case MsgBoxResult.Yes
                 ' With no remembered name, saving happens in SaveProjectDlg_FileOk once the user
@@ -48,8 +47,8 @@ Code1:
 
 
     Private Sub MainFrm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        ' 27 is Escape. KeyPreview is on, so the form sees keys before the focused control.
-        If e.KeyValue = 27 Then
+        ' KeyPreview is on, so the form sees keys before the focused control.
+        If e.KeyValue = Keys.Escape Then
             InstrumentChooser.PopUpPnl.Hide()
         ElseIf e.KeyCode = Keys.ControlKey Then
             ControlHeld = True
@@ -138,7 +137,6 @@ Code1:
         OutTrkLbl.Left = 30
         InstrumentChooser.PopUpPnl.Parent = Me
 
-Code0:
         Dim tempint As Integer = Me.Handle
         ' The window handle is passed before any other CallObject code in this method.
         CallObject(0, Len(tempint), tempint)
@@ -225,12 +223,10 @@ Code0:
         If FormLoadingComplete = False Then
             Exit Sub
         End If
-Resize:
         ' A minimized window has no area to lay out, so redrawing is skipped.
         If Me.WindowState = FormWindowState.Minimized Then
             Exit Sub
         End If
-UpdateScre:
         TrackFrm.ResizeTrackPanel()
         TrackFrm.TrackDraw()
         ChannelFrm.ResizeChnlImg()
@@ -292,7 +288,6 @@ UpdateScre:
         For x = 0 To StrFileNameArr.Length - 1
             sngFilNme(x) = AscW(StrFileNameArr(x))
         Next
-OpenFile:
         ' Same call and argument layout as in MainFrm_FormClosing.
         CallObject(300, Len(sngFilNme.Length), sngFilNme.Length, Len(sngFilNme(0)) * sngFilNme.Length, sngFilNme(0))
     End Sub

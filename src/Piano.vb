@@ -31,7 +31,7 @@ Public Class Piano
     Private RightKeyBrdX As Integer = 0
     Public RightKeyBrdY As Integer = StartY
     Private TotalOctaves As Integer = 7
-    Public PianoKeyNumber = 43
+    Public PianoKeyNumber As Integer = 43
     Private CurrentPianoTop As Integer
     Private DrawLength As Integer
     Private DelPinImg As Bitmap
@@ -91,7 +91,7 @@ Public Class Piano
         ' The width holds every step at 38 pixels plus the keyboard and a 5-pixel gap. For
         ' example, 8 beats gives 8*38 + 72 + 5 = 381. It is capped to the space beside the channel
         ' properties panel.
-        PitchMapPnl.Width = CType(Val(TotalBeats) * 38 + KeyBrdPnl.Width + 5, Integer)
+        PitchMapPnl.Width = TotalBeats * 38 + KeyBrdPnl.Width + 5
         If PitchMapPnl.Width > ChannelFrm.ChannelPic.Width - ChannelFrm.CurChnlPrptyPnl.Width Then
             PitchMapPnl.Width = ChannelFrm.ChannelPic.Width - ChannelFrm.CurChnlPrptyPnl.Width
         End If
@@ -120,7 +120,7 @@ Public Class Piano
 
         ' BeatNumPicGph is created only in ResizePitchMap, so that must have run before this.
         BeatNumPicGph.DrawImage(BeatsNumImage.Image, 0, 0, BeatNumPic.Width, BeatNumPic.Height)
-        For BNCnt = 0 To Val(TotalBeats) - 1
+        For BNCnt = 0 To TotalBeats - 1
             ' Labels are 1-based and placed every 38 pixels, the grid's step width, shifted by the
             ' horizontal scroll offset StepDrawStartNo.
             BeatNumPicGph.DrawString(BNCnt + 1, BeatFont, Brushes.White, 38 * BNCnt + StepDrawStartNo, 2)
@@ -291,10 +291,10 @@ Public Class Piano
         PianoScreenMap(KSOcntr).top = LeftKeyBrdY
         ' The key number comes from PianoKeyNumber, which counts down from 42 after the top C.
         ' Left black slices take the odd numbers between the white ones.
-        PianoScreenMap(KSOcntr).ItemNo = CInt(PianoKeyNumber)
+        PianoScreenMap(KSOcntr).ItemNo = PianoKeyNumber
         DummyKbScreenMap(KSOcntr).left = LeftKeyBrdX
         DummyKbScreenMap(KSOcntr).top = LeftKeyBrdY
-        DummyKbScreenMap(KSOcntr).ItemNo = CInt(PianoKeyNumber)
+        DummyKbScreenMap(KSOcntr).ItemNo = PianoKeyNumber
         PianoKeyNumber -= 1
         Select Case KeyType
             Case 10
@@ -416,8 +416,8 @@ Public Class Piano
                         ' Note positions and lengths are in sixteenths of a 38-pixel step.
                         ' Position 24 gives 24*38\16 = 57 pixels, and NoteLength 8 gives 19
                         ' pixels.
-                        BeatX = CType(n(Cnctr).Position * 38 \ 16 + StepDrawStartNo, Integer)
-                        BeatWd = CType(n(Cnctr).NoteLength * 38, Integer) \ 16
+                        BeatX = n(Cnctr).Position * 38 \ 16 + StepDrawStartNo
+                        BeatWd = n(Cnctr).NoteLength * 38 \ 16
                         PitchMapPicGph.DrawImage(MidImg.Image, BeatX, KeyY, BeatWd, BeatHt)
                         If n(Cnctr).Pined = 1 Then
                             PitchMapPicGph.DrawImage(DrgLftPinnedPic.Image, BeatX, KeyY, DrgLeftPic.Width, BeatHt)
@@ -549,15 +549,14 @@ Public Class Piano
         InstrumentChooser.PopUpPnl.Visible = False
 
         Dim FromBoxScreenObj As ScreenObjectType
-        Dim BeatIndex, CurrBoxNo As Integer
+        Dim BeatIndex As Integer
         Dim RetValue As Integer
         Dim BeatsInScr() As FmBeatSimpleTyp
         Dim BeatPartCnt As Integer
-        CurrBoxNo = CType(e.X \ DummyKeyBrdPic.Width, Integer)
         ' Snaps the hover column to the step under the mouse, counted from the scroll offset
         ' StepDrawStartNo as a click counts it. For example, e.X 100 gives 76 with no scroll.
         ' DrawOnPitchMap paints the dummy keyboard there.
-        BeatPosOnMov = CType((e.X - StepDrawStartNo) \ 38, Integer) * 38 + StepDrawStartNo
+        BeatPosOnMov = ((e.X - StepDrawStartNo) \ 38) * 38 + StepDrawStartNo
 
         If GetScreenObjectAtMousePostion(e.X, e.Y, PitchMapScreenMapCnt, PitchMapScreenMap, FromBoxScreenObj) = True Then
             DurationPic.Left = FromBoxScreenObj.left
@@ -573,7 +572,7 @@ Public Class Piano
                 BeatIndex = DurationPic.Tag
                 RetValue = CallObject(104, Len(BeatPartCnt), BeatPartCnt, BeatPartCnt * Len(BeatsInScr(0)), BeatsInScr(0))
                 If BeatPartCnt > 0 Then
-                    DurationPic.Width = CType(BeatsInScr(BeatIndex).NoteLength * 38, Integer) \ 16
+                    DurationPic.Width = BeatsInScr(BeatIndex).NoteLength * 38 \ 16
                 End If
             Else
                 DurationPic.Width = 38

@@ -877,8 +877,8 @@ Partial Public Class TrackFrm
                        Len(ScrnObj.ItemNo2), ScrnObj.ItemNo2, Len(CurrTime), CurrTime, Len(BeatsUsed), BeatsUsed)
             ' Each step counts as 0.1875 seconds. For example, step 400 is 75 seconds, shown as
             ' minute 1, second 15.
-            NoOfMin = CurrTime * 0.1875 \ 60
-            NoOfSec = CurrTime * 0.1875 Mod 60
+            NoOfMin = CurrTime * StepSeconds \ 60
+            NoOfSec = CurrTime * StepSeconds Mod 60
             MainFrm.DisplayLbl.Text = "Patternblock No:" & ScrnObj.ItemNo2 & _
                 ", Step No: " & CurrTime & ", Minute:" & NoOfMin & ", Second: " & NoOfSec
 
@@ -887,8 +887,8 @@ Partial Public Class TrackFrm
             PtnBlkPic.Visible = False
             MainFrm.Cursor = Cursors.Default
             CurrTime = TrkDrawStrtStpNo + (e.X - TrkLeftSpace) \ NoteLengthTrkPix
-            NoOfMin = CurrTime * 0.1875 \ 60
-            NoOfSec = CurrTime * 0.1875 Mod 60
+            NoOfMin = CurrTime * StepSeconds \ 60
+            NoOfSec = CurrTime * StepSeconds Mod 60
             MainFrm.DisplayLbl.Text = "Step No: " & CurrTime & ", Min: " & _
                                 NoOfMin & ",Sec: " & NoOfSec
             MainFrm.DisplayLbl.Visible = True
@@ -1162,8 +1162,8 @@ Partial Public Class TrackFrm
         If PtnBlkPic.Left < TrkLeftSpace Then PtnBlkPic.Left = TrkLeftSpace
 
         CurrTime = TrkDrawStrtStpNo + (PtnBlkPic.Left - TrkLeftSpace) \ NoteLengthTrkPix
-        Dim NoOfMin As Integer = CurrTime * 0.1875 \ 60
-        Dim NoOfSec As Integer = CurrTime * 0.1875 Mod 60
+        Dim NoOfMin As Integer = CurrTime * StepSeconds \ 60
+        Dim NoOfSec As Integer = CurrTime * StepSeconds Mod 60
         MainFrm.DisplayLbl.Text = "Step No: " & CurrTime & ", Min: " & _
                                 NoOfMin & ",Sec: " & NoOfSec
     End Sub
@@ -1212,7 +1212,6 @@ Partial Public Class TrackFrm
         Dim I As Integer
         Dim XonTime As Integer
         Dim FromBeatsX As Integer
-        Dim ToBeatsX As Integer
         Dim ToBeatsY As Integer
         Dim FromBeatsY As Integer
         Dim ChngOK As Integer
@@ -1245,8 +1244,6 @@ Partial Public Class TrackFrm
                 Dim Arry() As String = Split(PtnBlks2Mov(I), ",")
                 FromBeatsX = Arry(0)
                 ChngOK = Arry(2)
-                ToBeatsX = e.X - (TrkDrawStrtStpNo * NoteLengthTrkPix)
-                If ToBeatsX < 0 Then ToBeatsX = 0
                 ' The overlay's travel plus the cursor offset, converted to whole steps, is added
                 ' to each old start. Results below 0 are floored at 0.
                 ToBeatsY = PtnBlkPic.Left - PtnBlkXOnMov + e.X
@@ -1450,7 +1447,6 @@ Partial Public Class TrackFrm
         Dim ChnlPnlHt As Integer
         Dim ChnlPnlWd As Integer
         Dim NoOfTrks As Integer
-        Dim DummyPtns As Integer
         Dim NoOfPtns As Integer
         Dim VisibleStepCnt As Integer
 
@@ -1468,7 +1464,6 @@ Partial Public Class TrackFrm
             ' offset stays within 0 and total height minus visible height.
             DownPtnDiff = DownPixDiff * NoOfPtns \ TrkVScrlPic.Height
             NewDrawStartPtnNo = TrkDrawStrtY + DownPtnDiff
-            If IsCtrlPressed Then DummyPtns = DummyPtns * DummyTrkCnt
             If NewDrawStartPtnNo >= 0 And NewDrawStartPtnNo <= NoOfPtns - VisibleStepCnt Then
                 TrkDrawStrtY = NewDrawStartPtnNo
                 VscrllMouseDownYpos = e.Y
