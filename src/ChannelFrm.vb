@@ -114,16 +114,16 @@ Public Class ChannelFrm
         Dim ActiveChannel As Integer
         Dim ChannelCount As Integer
         Dim CurChannel As Integer
-        Dim ChnlDrawCnt As Integer
+        Dim ChnlDrawHt As Integer
         Dim ChnlDrawTop As Integer
-        Dim ChnlDrawWdth As Integer
-        Dim NoOFItems As Integer
+        Dim ChnlDrawLeft As Integer
+        Dim PtnWdth As Integer
         Dim CurChnlDelPosn As Integer
         Dim CurChnlDelPosnTop As Integer
         Dim CurChnlPlayPosn As Integer
         Dim CurChnlPlayPosnTop As Integer
-        Dim LastPtnPigeonHoleCount As Integer
-        Dim CurChnlLeftPicWdth As Integer
+        Dim ChnlBeatCnt As Integer
+        Dim CurChnlExtraHt As Integer
 
         ' A fresh bitmap is created, so each redraw starts blank.
         ResizeChnlImg()
@@ -136,17 +136,17 @@ Public Class ChannelFrm
         ' pattern blocks at 2n..3n-1. ItemNo is always the channel index.
         ChnlScreenMapCnt = ChannelCount * 3
         ReDim ChnlScreenMap(ChnlScreenMapCnt)
-        Dim SoundNo As Integer
-        CurChnlLeftPicWdth = 0
-        Result = CallObject(120, Len(-1), -1, Len(SoundNo), SoundNo)
+        Dim StepCount As Integer
+        CurChnlExtraHt = 0
+        Result = CallObject(120, Len(-1), -1, Len(StepCount), StepCount)
         If Result <> 1 Then Exit Sub
         For CurChannel = 0 To ChannelCount - 1
-            ChnlDrawWdth = Piano.KeyBrdPnl.Width + CurChnlPrptyPnl.Left + CurChnlPrptyPnl.Width
-            ' Strips are 35 pixels apart starting at 5. CurChnlLeftPicWdth stays 0 until the
+            ChnlDrawLeft = Piano.KeyBrdPnl.Width + CurChnlPrptyPnl.Left + CurChnlPrptyPnl.Width
+            ' Strips are 35 pixels apart starting at 5. CurChnlExtraHt stays 0 until the
             ' active channel is drawn, then pushes every later strip down.
-            ChnlDrawTop = 5 + CurChannel * (ChannelHt + 5) + CurChnlLeftPicWdth
-            NoOFItems = SoundNo * 38
-            ChnlDrawCnt = ChannelHt
+            ChnlDrawTop = 5 + CurChannel * (ChannelHt + 5) + CurChnlExtraHt
+            PtnWdth = StepCount * 38
+            ChnlDrawHt = ChannelHt
             If CurChannel = ActiveChannel Then
                 DelCurChnlBtn.Parent = CurChnlPrptyPic
                 PlyCurChnlBtn.Parent = CurChnlPrptyPic
@@ -157,10 +157,10 @@ Public Class ChannelFrm
                 PlyCurChnlBtn.Tag = CurChannel
                 DelCurChnlBtn.Tag = CurChannel
                 SetCurChnlPrptys()
-                ' Worked example with a PitchMapPnl height of 150: this gives 120, so ChnlDrawCnt
+                ' Worked example with a PitchMapPnl height of 150: this gives 120, so ChnlDrawHt
                 ' becomes 30 + 90 = 120 and each following strip moves down by 120.
-                CurChnlLeftPicWdth = Piano.PitchMapPnl.Height - ChannelHt
-                ChnlDrawCnt = ChnlDrawCnt + (CurChnlLeftPicWdth - ChannelHt)
+                CurChnlExtraHt = Piano.PitchMapPnl.Height - ChannelHt
+                ChnlDrawHt = ChnlDrawHt + (CurChnlExtraHt - ChannelHt)
                 Piano.PitchMapPnl.Top = ChnlDrawTop
                 Piano.PitchMapPnl.Left = CurChnlPrptyPnl.Left + CurChnlPrptyPnl.Width
                 Piano.PitchMapPnl.Visible = True
@@ -172,12 +172,12 @@ Public Class ChannelFrm
                 CurChnlPrptyPnl.Left = 0
                 CurChnlPrptyPnl.Visible = True
             End If
-            ChannelGph.DrawImage(ChnlPic.Image, ChnlDrawWdth, ChnlDrawTop, NoOFItems, ChnlDrawCnt)
+            ChannelGph.DrawImage(ChnlPic.Image, ChnlDrawLeft, ChnlDrawTop, PtnWdth, ChnlDrawHt)
             ChannelGph.DrawImage(ChnlLeftPic.Image, CurChnlPrptyPnl.Left, ChnlDrawTop, CurChnlPrptyPnl.Width, ChannelHt)
 
-            ChannelGph.DrawImage(ChnlLeftKbPic.Image, ChnlDrawWdth - Piano.KeyBrdPnl.Width, ChnlDrawTop, Piano.KeyBrdPnl.Width, ChannelHt)
+            ChannelGph.DrawImage(ChnlLeftKbPic.Image, ChnlDrawLeft - Piano.KeyBrdPnl.Width, ChnlDrawTop, Piano.KeyBrdPnl.Width, ChannelHt)
 
-            CurChnlPlayPosn = ChnlDrawWdth - PlayPic.Width - Piano.KeyBrdPnl.Width
+            CurChnlPlayPosn = ChnlDrawLeft - PlayPic.Width - Piano.KeyBrdPnl.Width
             CurChnlPlayPosnTop = ChnlDrawTop
 
             CurChnlDelPosn = 10 'channel left
@@ -204,36 +204,36 @@ Public Class ChannelFrm
             ChnlScreenMap(CurChannel + ChannelCount).ItemType = 3
             ChnlScreenMap(CurChannel + ChannelCount).ItemNo = CurChannel
             'creating screenmap for pattern blk
-            ChnlScreenMap(CurChannel + (ChannelCount * 2)).left = ChnlDrawWdth - Piano.KeyBrdPnl.Width - CurChnlPrptyPnl.Width
-            ChnlScreenMap(CurChannel + (ChannelCount * 2)).right = ChnlScreenMap(CurChannel + (ChannelCount * 2)).left + NoOFItems + Piano.KeyBrdPnl.Width + CurChnlPrptyPnl.Width
+            ChnlScreenMap(CurChannel + (ChannelCount * 2)).left = ChnlDrawLeft - Piano.KeyBrdPnl.Width - CurChnlPrptyPnl.Width
+            ChnlScreenMap(CurChannel + (ChannelCount * 2)).right = ChnlScreenMap(CurChannel + (ChannelCount * 2)).left + PtnWdth + Piano.KeyBrdPnl.Width + CurChnlPrptyPnl.Width
             ChnlScreenMap(CurChannel + (ChannelCount * 2)).top = ChnlDrawTop
-            ' ChnlDrawCnt is used so the taller active strip stays clickable over its full height.
-            ChnlScreenMap(CurChannel + (ChannelCount * 2)).bottom = ChnlDrawTop + ChnlDrawCnt
+            ' ChnlDrawHt is used so the taller active strip stays clickable over its full height.
+            ChnlScreenMap(CurChannel + (ChannelCount * 2)).bottom = ChnlDrawTop + ChnlDrawHt
             ChnlScreenMap(CurChannel + (ChannelCount * 2)).ItemType = 1
             ChnlScreenMap(CurChannel + (ChannelCount * 2)).ItemNo = CurChannel
 
-            LastPtnPigeonHoleCount = 0
-            Result = CallObject(112, Len(CurChannel), CurChannel, Len(LastPtnPigeonHoleCount), LastPtnPigeonHoleCount)
+            ChnlBeatCnt = 0
+            Result = CallObject(112, Len(CurChannel), CurChannel, Len(ChnlBeatCnt), ChnlBeatCnt)
             Dim Beats() As FmBeatSimpleTyp
             ' The count is reset to 0 beforehand, so a failed call cannot reuse the previous
             ' channel's count. A count of 0 skips drawing, which keeps Beats(0) valid and gives
             ' GetMaxNdMinKeys at least one entry.
-            If Result = 1 AndAlso LastPtnPigeonHoleCount <> 0 Then
-                ReDim Beats(LastPtnPigeonHoleCount - 1)
+            If Result = 1 AndAlso ChnlBeatCnt <> 0 Then
+                ReDim Beats(ChnlBeatCnt - 1)
                 ' This is the second call for the same channel. The buffer size is given in bytes,
                 ' as count * Len(Beats(0)).
-                CallObject(112, Len(CurChannel), CurChannel, Len(LastPtnPigeonHoleCount), LastPtnPigeonHoleCount, LastPtnPigeonHoleCount * Len(Beats(0)), Beats(0))
+                CallObject(112, Len(CurChannel), CurChannel, Len(ChnlBeatCnt), ChnlBeatCnt, ChnlBeatCnt * Len(Beats(0)), Beats(0))
                 Dim BlockImage As Bitmap
                 Dim BlockGph As Graphics
-                ' NoOFItems must be positive here, or the Bitmap constructor throws.
-                BlockImage = New Bitmap(NoOFItems, ChnlDrawCnt)
+                ' PtnWdth must be positive here, or the Bitmap constructor throws.
+                BlockImage = New Bitmap(PtnWdth, ChnlDrawHt)
                 BlockGph = Graphics.FromImage(BlockImage)
                 Dim MaxKey As Integer
                 Dim MinKey As Integer
                 Dim YPosnBeat As Integer
                 Dim XPosnBeat As Integer
 
-                Call GetMaxNdMinKeys(MaxKey, MinKey, Beats, LastPtnPigeonHoleCount)
+                Call GetMaxNdMinKeys(MaxKey, MinKey, Beats, ChnlBeatCnt)
 
                 Dim Range As Integer
                 Dim Wdth As Integer
@@ -244,24 +244,24 @@ Public Class ChannelFrm
                     Range = 1
                 End If
 
-                Dim BeatNúmber As Integer
-                For BeatNúmber = 0 To LastPtnPigeonHoleCount - 1
+                Dim BeatNumber As Integer
+                For BeatNumber = 0 To ChnlBeatCnt - 1
                     ' Notes are scaled into ChannelHt - 8 pixels because each note is drawn 8
                     ' high, with the highest key at the top. Integer division is used. For
                     ' example, with MaxKey 60, MinKey 48 and key 54, the top is (22 * 6) \ 12 =
                     ' 11.
-                    YPosnBeat = (((ChannelHt - 8) * (MaxKey - Beats(BeatNúmber).Key)) \ Range)
+                    YPosnBeat = (((ChannelHt - 8) * (MaxKey - Beats(BeatNumber).Key)) \ Range)
                     ' Position uses 38 pixels per 16 units, then adds StepDrawStartNo. For
                     ' example, Position 8 gives 304 \ 16 = 19.
-                    XPosnBeat = (Beats(BeatNúmber).Position * 38 \ 16) + StepDrawStartNo
+                    XPosnBeat = (Beats(BeatNumber).Position * 38 \ 16) + StepDrawStartNo
                     ' NoteLength uses the same scale, so length 16 is 38 pixels wide and lengths
                     ' below 1 give a width of 0.
-                    Wdth = (Beats(BeatNúmber).NoteLength * 38) \ 16
+                    Wdth = (Beats(BeatNumber).NoteLength * 38) \ 16
                     BlockGph.DrawImage(Piano.DurationPic.Image, XPosnBeat, YPosnBeat, Wdth, 8)
                 Next
                 ' The note image is squeezed to 20 pixels less than its own width. For example,
                 ' 380 becomes 360.
-                ChannelGph.DrawImage(BlockImage, ChnlDrawWdth, ChnlDrawTop, NoOFItems - 20, ChnlDrawCnt)
+                ChannelGph.DrawImage(BlockImage, ChnlDrawLeft, ChnlDrawTop, PtnWdth - 20, ChnlDrawHt)
                 BlockGph.Dispose()
                 BlockImage.Dispose()
 
@@ -292,21 +292,21 @@ Public Class ChannelFrm
         Next
     End Sub
     Private Sub ChannelPic_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ChannelPic.MouseDown
-        Dim PatternBlockNo As Integer
+        Dim ChnlNo As Integer
         Dim ScrnObjectFound As ScreenObjectType
         Dim Result As Integer
 
         InstrumentChooser.PopUpPnl.Visible = False
         ' Hit-testing uses the map built by the last DrawChannels call.
         If GetScreenObjectAtMousePostion(e.X, e.Y, ChnlScreenMapCnt, ChnlScreenMap, ScrnObjectFound) = False Then Exit Sub
-        PatternBlockNo = ScrnObjectFound.ItemNo
+        ChnlNo = ScrnObjectFound.ItemNo
         ' For any other ItemType, Result stays 0 and the redraw below is skipped.
         If ScrnObjectFound.ItemType = 1 Then
-            Result = CallObject(111, Len(PatternBlockNo), PatternBlockNo)
+            Result = CallObject(111, Len(ChnlNo), ChnlNo)
         ElseIf ScrnObjectFound.ItemType = 2 Then
-            Result = CallObject(117, Len(PatternBlockNo), PatternBlockNo)
+            Result = CallObject(117, Len(ChnlNo), ChnlNo)
         ElseIf ScrnObjectFound.ItemType = 3 Then
-            Result = CallObject(118, Len(PatternBlockNo), PatternBlockNo)
+            Result = CallObject(118, Len(ChnlNo), ChnlNo)
         End If
         If Result <> 1 Then Exit Sub
         ResizeChnlImg()

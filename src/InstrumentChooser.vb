@@ -49,7 +49,7 @@ Public Class InstrumentChooser
     Private InstrumentChoosenGph As Graphics
     Private Flag As Boolean = True
     Private PrevInstrChoosenPlayed As Integer = -1
-    Private B As Boolean = True
+    Private BlinkOn As Boolean = True
     Private Sub InstrumentChooser_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitializeInstrumentChooser()
     End Sub
@@ -135,13 +135,13 @@ Public Class InstrumentChooser
                     InstrCat(i).Instrs(J).SoundsCnt = ThrSplits.Length
                     ReDim InstrCat(i).Instrs(J).Sounds(ThrSplits.Length - 1)
                     Dim Temp() As String
-                    Dim FineName As String
+                    Dim FileName As String
                     For k = 0 To ThrSplits.Count - 1
                         Temp = Split(ThrSplits(k), IO.Path.DirectorySeparatorChar)
-                        FineName = Temp(Temp.Count - 1)
+                        FileName = Temp(Temp.Count - 1)
                         ' The sound name is the file name less its extension: "snare.wav" gives
                         ' "snare" and "snare.v2.wav" gives "snare.v2".
-                        Temp = Split(FineName, ".")
+                        Temp = Split(FileName, ".")
                         ReDim Preserve Temp(Temp.Count - 2)
                         InstrCat(i).Instrs(J).Sounds(k) = Join(Temp, ".")
                     Next
@@ -274,7 +274,7 @@ Public Class InstrumentChooser
         Dim Graphic As Graphics
         Dim InstrImageBrush As SolidBrush
         Dim FullBackGrndBrush As SolidBrush
-        Dim I, J, K, ClrCnv As Integer
+        Dim I, J, K, SoundTop As Integer
         Dim InstrPos, InstrPos1, InstrPos2 As Integer
         Dim PointerFor As Integer
 
@@ -370,11 +370,11 @@ Public Class InstrumentChooser
                         Graphic.DrawImage(InstrTopPic.Image, 10, IYpos, InstrTopPic.Width, InstrTopPic.Height)
                         Graphic.DrawString(InstrCat(CategoryChoosen).Instrs(J).InstrName & ":", GlobalFont, Brushes.White, _
                          RctX, IYpos + RctY)
-                        ClrCnv = IYpos + InstrumentImg.Height
+                        SoundTop = IYpos + InstrumentImg.Height
                         InstrScreenObjectCnt += InstrCat(CategoryChoosen).Instrs(InstrumentChoosen).SoundsCnt
                         ReDim Preserve InstrScreenObject(InstrScreenObjectCnt - 1)
                         For N As Integer = 0 To InstrCat(CategoryChoosen).Instrs(InstrumentChoosen).SoundsCnt - 1
-                            K = ClrCnv + N * SoundImg.Height
+                            K = SoundTop + N * SoundImg.Height
                             If K > PopUpInstrPic.Height Then MovDwnBtn.Enabled = True
                             Graphic.DrawImage(CatgMiddlePic.Image, 0, K, CatgMiddlePic.Width, CatgMiddlePic.Height)
                             Graphic.DrawImage(InstrMiddlePic.Image, 10, K, InstrMiddlePic.Width, InstrMiddlePic.Height)
@@ -717,12 +717,12 @@ Public Class InstrumentChooser
     End Sub
 
     Private Sub ChsInstrTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChsInstrTimer.Tick
-        B = Not B
+        BlinkOn = Not BlinkOn
         InstrumentChoosenGph.DrawImage(CategoryImg.Image, 0, 0, InstrumentChoosenPic.Width, CategoryImg.Height)
         InstrumentChoosenGph.DrawImage(InstrumentImg.Image, 0, CategoryImg.Height, InstrumentChoosenPic.Width, InstrumentImg.Height)
         InstrumentChoosenGph.DrawImage(SoundImg.Image, 0, CategoryImg.Height + InstrumentImg.Height, InstrumentChoosenPic.Width, SoundImg.Height)
         ' With the 250 ms interval, the prompt text is drawn on every second tick.
-        If B Then
+        If BlinkOn Then
             InstrumentChoosenGph.DrawString("Click Here", GlobalFont, Brushes.White, 40, 5)
             InstrumentChoosenGph.DrawString("To Choose", GlobalFont, Brushes.White, 40, CategoryImg.Height + 5)
             InstrumentChoosenGph.DrawString("Instrument", GlobalFont, Brushes.White, 40, CategoryImg.Height + InstrumentImg.Height + 5)

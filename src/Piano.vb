@@ -339,7 +339,7 @@ Public Class Piano
                 LeftKeyBrdY += Piano_White_12.Height
         End Select
     End Sub
-    Private Sub DrawKeyBoardRightPart(ByVal KeyType As Integer, ByVal ItemNum As Integer, ByVal KeyNum As String, ByVal BoldTxt As String)
+    Private Sub DrawKeyBoardRightPart(ByVal KeyType As Integer, ByVal ItemNum As Integer, ByVal KeyLetter As String, ByVal BoldTxt As String)
         Dim PntrBoldFont As New Font("Trebuchet MS", 8, FontStyle.Bold), PntrRegularFont As New Font("Trebuchet MS", 8, FontStyle.Regular)
         PianoScreenMap(KSOcntr).left = RightKeyBrdX
         PianoScreenMap(KSOcntr).top = RightKeyBrdY
@@ -354,12 +354,12 @@ Public Class Piano
             Case 14
                 KeyBoardPicGph.DrawImage(Piano_White_14.Image, RightKeyBrdX, RightKeyBrdY, Piano_White_14.Width, Piano_White_14.Height)
                 DummyKbGph.DrawImage(Piano_White_14_Opc.Image, 19, RightKeyBrdY, 19, Piano_White_14.Height)
-                If KeyNum = BoldTxt Then
-                    KeyBoardPicGph.DrawString(KeyNum, PntrBoldFont, Brushes.Black, RightKeyBrdX + 7, RightKeyBrdY + 1)
-                    DummyKbGph.DrawString(KeyNum, PntrBoldFont, Brushes.Gray, 20, RightKeyBrdY + 1)
+                If KeyLetter = BoldTxt Then
+                    KeyBoardPicGph.DrawString(KeyLetter, PntrBoldFont, Brushes.Black, RightKeyBrdX + 7, RightKeyBrdY + 1)
+                    DummyKbGph.DrawString(KeyLetter, PntrBoldFont, Brushes.Gray, 20, RightKeyBrdY + 1)
                 Else
-                    KeyBoardPicGph.DrawString(KeyNum, PntrRegularFont, Brushes.Black, RightKeyBrdX + 7, RightKeyBrdY + 1)
-                    DummyKbGph.DrawString(KeyNum, PntrRegularFont, Brushes.Gray, 20, RightKeyBrdY + 1)
+                    KeyBoardPicGph.DrawString(KeyLetter, PntrRegularFont, Brushes.Black, RightKeyBrdX + 7, RightKeyBrdY + 1)
+                    DummyKbGph.DrawString(KeyLetter, PntrRegularFont, Brushes.Gray, 20, RightKeyBrdY + 1)
                 End If
                 PianoScreenMap(KSOcntr).right = RightKeyBrdX + Piano_White_14.Width
                 PianoScreenMap(KSOcntr).bottom = RightKeyBrdY + Piano_White_14.Height
@@ -371,12 +371,12 @@ Public Class Piano
             Case 16
                 KeyBoardPicGph.DrawImage(Piano_White_16.Image, RightKeyBrdX, RightKeyBrdY, Piano_White_16.Width, Piano_White_16.Height)
                 DummyKbGph.DrawImage(Piano_White_16_Opc.Image, 19, RightKeyBrdY, 19, Piano_White_16.Height)
-                If KeyNum = BoldTxt Then
-                    KeyBoardPicGph.DrawString(KeyNum, PntrBoldFont, Brushes.Black, RightKeyBrdX + 7, RightKeyBrdY + 1)
-                    DummyKbGph.DrawString(KeyNum, PntrBoldFont, Brushes.Gray, 20, RightKeyBrdY + 1)
+                If KeyLetter = BoldTxt Then
+                    KeyBoardPicGph.DrawString(KeyLetter, PntrBoldFont, Brushes.Black, RightKeyBrdX + 7, RightKeyBrdY + 1)
+                    DummyKbGph.DrawString(KeyLetter, PntrBoldFont, Brushes.Gray, 20, RightKeyBrdY + 1)
                 Else
-                    KeyBoardPicGph.DrawString(KeyNum, PntrRegularFont, Brushes.Black, RightKeyBrdX + 7, RightKeyBrdY + 1)
-                    DummyKbGph.DrawString(KeyNum, PntrRegularFont, Brushes.Gray, 20, RightKeyBrdY + 1)
+                    KeyBoardPicGph.DrawString(KeyLetter, PntrRegularFont, Brushes.Black, RightKeyBrdX + 7, RightKeyBrdY + 1)
+                    DummyKbGph.DrawString(KeyLetter, PntrRegularFont, Brushes.Gray, 20, RightKeyBrdY + 1)
                 End If
                 PianoScreenMap(KSOcntr).right = RightKeyBrdX + Piano_White_16.Width
                 PianoScreenMap(KSOcntr).bottom = RightKeyBrdY + Piano_White_16.Height
@@ -535,10 +535,10 @@ Public Class Piano
         XpostOnKBC = e.X - StepDrawStartNo - CurrentBoxXcntr * 38
         YpostOnKBC = e.Y
         If GetScreenObjectAtMousePostion(XpostOnKBC, YpostOnKBC, DummyKbScreenMapCnt, DummyKbScreenMap, ToBoxScreenObj) = True Then
-            Dim oldPosition, PitchNum As Integer
-            oldPosition = CurrentBoxXcntr * 16
+            Dim NotePosition, PitchNum As Integer
+            NotePosition = CurrentBoxXcntr * 16
             PitchNum = ToBoxScreenObj.ItemNo
-            RetValue = CallObject(103, Len(PitchNum), PitchNum, Len(oldPosition), oldPosition)
+            RetValue = CallObject(103, Len(PitchNum), PitchNum, Len(NotePosition), NotePosition)
             If RetValue = 1 Then
                 Call DrawOnPitchMap()
             End If

@@ -61,7 +61,7 @@ Partial Public Class TrackFrm
     Private IsMouseOnVolSlider As Boolean = False
     Private YonVolSlider As Integer
     Private IsMouseOnPanSlider As Boolean = False
-    Private YonPanSlider As Integer
+    Private XonPanSlider As Integer
 
     ''' <summary>
     ''' Sizes the panel to its content, aligns the song strip with the timeline, and recreates the
@@ -71,7 +71,7 @@ Partial Public Class TrackFrm
     Public Sub ResizeTrackPanel()
         Dim TrkPnlWd As Integer
         Dim TrkPnlHt As Integer
-        Dim ComputerTime As Integer
+        Dim Result As Integer
         Dim NoOfTimeLen As Integer
 
         CalculateTrkPnlHtWd(TrkPnlWd, TrkPnlHt)
@@ -96,10 +96,10 @@ Partial Public Class TrackFrm
         MainFrm.DisplayLbl.Top = MainFrm.TopPic.Top + _
             MainFrm.TopPic.Height - MainFrm.DisplayLbl.Height - 2
 
-        ComputerTime = CallObject(207, Len(NoOfTimeLen), NoOfTimeLen)
+        Result = CallObject(207, Len(NoOfTimeLen), NoOfTimeLen)
         ' When the call does not return 1, the scroll buttons, scroll bars and TrkImg keep their
         ' earlier size and position.
-        If ComputerTime <> 1 Then
+        If Result <> 1 Then
             Exit Sub
         End If
 
@@ -300,8 +300,8 @@ Partial Public Class TrackFrm
         Dim VertOffset As Integer = 0
         Dim PtnBlkNo As Integer = 0
         Dim TimeCnt As Integer
-        Dim UserSelChnl As Integer
-        Dim ControlSignCnt As Integer
+        Dim SelPtnBlk As Integer
+        Dim PtnBlkWd As Integer
         Dim BeatsCnt As Integer
         Dim SelBeatsCnt As Integer
         Dim PatternCnt As Integer
@@ -311,14 +311,14 @@ Partial Public Class TrackFrm
         Dim J As Integer
         Dim TrkOnOff As Integer
         Dim TrkNo As Integer
-        Dim BeatsUsed As Integer
+        Dim PtnBlkCnt As Integer
         Dim AudioTrkPic As Bitmap
         Dim AudioTrkGph As Graphics
         Dim SongImg As Bitmap
         Dim SongGph As Graphics
-        Dim ComputerTime As Integer
+        Dim Result As Integer
         Dim TrackVol As Integer
-        Dim InstCount As Integer
+        Dim TrackPan As Integer
         Dim TrkType As Integer
         ' -1 stays when no track is selected, so neither panel is shown for it.
         Dim SelTrkType As Integer = -1
@@ -336,10 +336,10 @@ Partial Public Class TrackFrm
         AudioTrkGph.DrawImage(TrackImage.Image, 0, 0, AudioTrkPic.Width, AudioTrkPic.Height)
 
         CallObject(201, Len(NoOfTrks), NoOfTrks)
-        ComputerTime = CallObject(203, Len(TrkNoSelected), TrkNoSelected)
+        Result = CallObject(203, Len(TrkNoSelected), TrkNoSelected)
 
         ' With no selected track, -1 matches no row, so no panel is opened under a track below.
-        If ComputerTime <> 1 Then
+        If Result <> 1 Then
             TrkNoSelected = -1
             ChannelFrm.ChannelPanel.Visible = False
             InstrumentChooser.InstrumentChoosenPnl.Visible = False
@@ -411,7 +411,7 @@ Partial Public Class TrackFrm
             End If
 
             CallObject(220, Len(TrkNo), TrkNo, Len(TrackVol), TrackVol)
-            CallObject(221, Len(TrkNo), TrkNo, Len(InstCount), InstCount)
+            CallObject(221, Len(TrkNo), TrkNo, Len(TrackPan), TrackPan)
 
             ' Volume 0..200 maps onto TrkVolPic.Height - 8 pixels, measured up from the bottom.
             ' With the 58-pixel image, volume 100 puts the slider 50 / 200 * 100 = 25 pixels above
@@ -420,7 +420,7 @@ Partial Public Class TrackFrm
             ' Pan -20..20 maps onto the free width of the pan bar. With a 48-pixel bar and a
             ' 10-pixel slider, -20 gives 0, 0 gives 19 and 20 gives 38. PanSliderPic_MouseUp
             ' applies the inverse.
-            PanPicOffset = (InstCount + 20) / 40 * _
+            PanPicOffset = (TrackPan + 20) / 40 * _
                            (TrkPanPic.Width - PanSliderPic.Width)
 
             TrkGph.DrawImage(TrkVolPic.Image, CtrlVolLeft, CtrlVolTop, _
@@ -482,45 +482,45 @@ Partial Public Class TrackFrm
             TrkScreenMap(TrkNo + NoOfTrks * 5).ItemType = 6
             TrkScreenMap(TrkNo + NoOfTrks * 5).ItemNo = TrkNo
 
-            ComputerTime = CallObject(209, Len(TrkNo), TrkNo, Len(BeatsUsed), BeatsUsed)
+            Result = CallObject(209, Len(TrkNo), TrkNo, Len(PtnBlkCnt), PtnBlkCnt)
             ' The block map grows by this track's block count before filling. PtnBlkNo keeps
             ' counting across tracks, so entries stay in track order.
-            PtnBlkScreenMapCnt = PtnBlkScreenMapCnt + BeatsUsed
+            PtnBlkScreenMapCnt = PtnBlkScreenMapCnt + PtnBlkCnt
             ReDim Preserve PtnBlkScreenMap(PtnBlkScreenMapCnt - 1)
 
-            If ComputerTime = 1 Then
-                For PatternCnt = 0 To BeatsUsed - 1
+            If Result = 1 Then
+                For PatternCnt = 0 To PtnBlkCnt - 1
                     CallObject(210, _
                             Len(TrkNo), TrkNo, _
                             Len(PatternCnt), PatternCnt, Len(TimeCnt), _
                             TimeCnt, Len(BeatsCnt), BeatsCnt)
-                    ControlSignCnt = BeatsCnt * NoteLengthTrkPix
+                    PtnBlkWd = BeatsCnt * NoteLengthTrkPix
                     ' Blocks before TrkDrawStrtStpNo get a negative offset. Their map entries can
                     ' start left of TrkLeftSpace, which TrackPic_MouseMove checks for.
                     LeftOffset = (TimeCnt - TrkDrawStrtStpNo) * NoteLengthTrkPix
 
                     PtnBlkTop = TrkTop + 2
                     AudioTrkGph.DrawImage(PtnBlkImage.Image, LeftOffset, _
-                            PtnBlkTop, ControlSignCnt, TrackHt - 4)
+                            PtnBlkTop, PtnBlkWd, TrackHt - 4)
 
                     ' Blocks in the current selection or copy list get the highlight drawn over
                     ' them. The match is on the "track,pattern" text.
                     For J = 0 To PtnBlks2MovCnt - 1
                         Dim Arry() As String = Split(PtnBlks2Mov(J), ",")
                         I = Arry(0)
-                        UserSelChnl = Arry(1)
-                        If I = TrkNo And UserSelChnl = PatternCnt Then
+                        SelPtnBlk = Arry(1)
+                        If I = TrkNo And SelPtnBlk = PatternCnt Then
                             AudioTrkGph.DrawImage(PtnBlkCpyHilit.Image, LeftOffset, _
-                                                PtnBlkTop, ControlSignCnt, TrackHt - 4)
+                                                PtnBlkTop, PtnBlkWd, TrackHt - 4)
                         End If
                     Next
                     ' The song strip shows the same blocks with 10 pixels of margin above and
                     ' below.
                     SongGph.DrawImage(PtnBlkImage.Image, (TimeCnt - TrkDrawStrtStpNo) * _
-                                        NoteLengthTrkPix, 10, ControlSignCnt, SongImg.Height - 20)
+                                        NoteLengthTrkPix, 10, PtnBlkWd, SongImg.Height - 20)
 
                     PtnBlkScreenMap(PtnBlkNo).left = VolPnlWd + LeftOffset
-                    PtnBlkScreenMap(PtnBlkNo).right = PtnBlkScreenMap(PtnBlkNo).left + ControlSignCnt
+                    PtnBlkScreenMap(PtnBlkNo).right = PtnBlkScreenMap(PtnBlkNo).left + PtnBlkWd
                     PtnBlkScreenMap(PtnBlkNo).top = PtnBlkTop
                     PtnBlkScreenMap(PtnBlkNo).bottom = TrkTop + TrackHt - 4
                     PtnBlkScreenMap(PtnBlkNo).ItemNo = TrkNo
@@ -537,7 +537,7 @@ Partial Public Class TrackFrm
             ' A selected beat track (type 0) gets the channel panel directly under its row.
             ' VertOffset then takes the panel height so the rows after it move down.
             If TrkNo = TrkNoSelected And TrkType = 0 Then
-                ComputerTime = CallObject(120, _
+                Result = CallObject(120, _
                             Len(TrkNo), TrkNo, Len(SelBeatsCnt), SelBeatsCnt)
                 ChannelFrm.BeatsCntCmbo.Text = SelBeatsCnt
                 ChannelFrm.ChannelPanel.Top = TrkTop + TrackHt
@@ -585,9 +585,9 @@ Partial Public Class TrackFrm
         Dim LwrShrtPntr As Long
         Dim UperShrtPntr As Long
         Dim Y As Integer
-        Dim LwrShrtMin As Integer
-        Dim UperShrtMin As Integer
-        Dim TrkWavComponement As Bitmap
+        Dim LwrShrtMax As Integer
+        Dim UperShrtMax As Integer
+        Dim TrkWavImg As Bitmap
         Dim TrkWavGph As Graphics
         Dim ScaleFactor As Single
         Dim AmplitudeFactor As Single
@@ -613,79 +613,79 @@ Partial Public Class TrackFrm
         CallObject(225, Len(TrkNo), TrkNo, Len(NoOfSamples), NoOfSamples, Len(LwrShort(0)) * LwrShort.Length, _
                         LwrShort(0), Len(UperShort(0)) * UperShort.Length, UperShort(0))
 
-        TrkWavComponement = New Bitmap(AudioEditor.WavDisplayPic.Width, AudioEditor.WavDisplayPic.Height)
-        TrkWavGph = Graphics.FromImage(TrkWavComponement)
+        TrkWavImg = New Bitmap(AudioEditor.WavDisplayPic.Width, AudioEditor.WavDisplayPic.Height)
+        TrkWavGph = Graphics.FromImage(TrkWavImg)
 
-        ScaleFactor = TrkWavComponement.Width / NoOfSamples 'Setting Up Horizontal Scale
+        ScaleFactor = TrkWavImg.Width / NoOfSamples 'Setting Up Horizontal Scale
         ' One full 16-bit amplitude (32768) spans the whole image height.
-        AmplitudeFactor = TrkWavComponement.Height / (2 ^ 15)
+        AmplitudeFactor = TrkWavImg.Height / (2 ^ 15)
 
 
         Dim NoOfPoints As Integer
         Dim I As Integer
         Dim J As Integer
-        Dim PicUperYPos As Integer
-        Dim PicLowerYPos As Integer
-        Dim CurrMaxPntr As Integer
-        Dim CurrMinPntr As Integer
+        Dim LwrBarTop As Integer
+        Dim UperBarTop As Integer
+        Dim UperShrtMin As Integer
+        Dim LwrShrtMin As Integer
         Dim SampZm As Integer
 
         ' Samples per column is the samples-per-pixel figure minus ZoomWav, at least 7 and at most
         ' samples-per-pixel. For example, 44100 samples in 441 pixels with ZoomWav 30 gives 100 -
         ' 30 = 70 samples per column, so 630 columns.
-        SampZm = NoOfSamples / TrkWavComponement.Width - AudioEditor.ZoomWav
+        SampZm = NoOfSamples / TrkWavImg.Width - AudioEditor.ZoomWav
         If SampZm < 7 Then SampZm = 7
-        If SampZm > NoOfSamples / TrkWavComponement.Width Then SampZm = NoOfSamples / TrkWavComponement.Width
+        If SampZm > NoOfSamples / TrkWavImg.Width Then SampZm = NoOfSamples / TrkWavImg.Width
         NoOfPoints = NoOfSamples / SampZm
 
         AudioEditor.VolDecBtn.Tag = 0
         AudioEditor.VolIncBtn.Tag = LwrShort.Length
 
-        Dim UpperPicYPos As Integer
-        Dim LowerPicYPos As Integer
+        Dim UperBarHt As Integer
+        Dim LwrBarHt As Integer
 
         For I = 0 To NoOfPoints
-            CurrMinPntr = 32768
-            LwrShrtMin = 0
-            CurrMaxPntr = 32768
-            UperShrtMin = 0
+            LwrShrtMin = 32768
+            LwrShrtMax = 0
+            UperShrtMin = 32768
+            UperShrtMax = 0
 
             ' The last group is shortened so J stays inside the arrays; no column is drawn past them.
             If J >= LwrShort.Length Then Exit For
             If J + SampZm > LwrShort.Length Then SampZm = LwrShort.Length - J
 
             ' For each group, the loop tracks the smallest and largest absolute sample of each
-            ' array. CurrMinPntr and LwrShrtMin hold the smallest and largest for LwrShort, and
-            ' CurrMaxPntr and UperShrtMin for UperShort.
+            ' array. LwrShrtMin and LwrShrtMax hold the smallest and largest for LwrShort, and
+            ' UperShrtMin and UperShrtMax for UperShort.
             For Y = 0 To SampZm - 1
                 LwrShrtPntr = LwrShort(J)
                 UperShrtPntr = UperShort(J)
                 If LwrShrtPntr < 0 Then LwrShrtPntr = LwrShrtPntr * -1
                 If UperShrtPntr < 0 Then UperShrtPntr = UperShrtPntr * -1
 
-                If LwrShrtPntr < CurrMinPntr Then CurrMinPntr = LwrShrtPntr
-                If LwrShrtPntr > LwrShrtMin Then LwrShrtMin = LwrShrtPntr
+                If LwrShrtPntr < LwrShrtMin Then LwrShrtMin = LwrShrtPntr
+                If LwrShrtPntr > LwrShrtMax Then LwrShrtMax = LwrShrtPntr
 
-                If UperShrtPntr < CurrMaxPntr Then CurrMaxPntr = UperShrtPntr
-                If UperShrtPntr > UperShrtMin Then UperShrtMin = UperShrtPntr
+                If UperShrtPntr < UperShrtMin Then UperShrtMin = UperShrtPntr
+                If UperShrtPntr > UperShrtMax Then UperShrtMax = UperShrtPntr
                 J += 1
             Next
 
             ' Bar heights are the spread between largest and smallest absolute value, scaled to
             ' the image. Each bar is then centred vertically.
-            LowerPicYPos = (LwrShrtMin - CurrMinPntr) * AmplitudeFactor
-            UpperPicYPos = (UperShrtMin - CurrMaxPntr) * AmplitudeFactor
+            LwrBarHt = (LwrShrtMax - LwrShrtMin) * AmplitudeFactor
+            UperBarHt = (UperShrtMax - UperShrtMin) * AmplitudeFactor
 
-            PicUperYPos = (TrkWavComponement.Height - LowerPicYPos) / 2
-            PicLowerYPos = (TrkWavComponement.Height - UpperPicYPos) / 2
+            LwrBarTop = (TrkWavImg.Height - LwrBarHt) / 2
+            UperBarTop = (TrkWavImg.Height - UperBarHt) / 2
 
 
-            TrkWavGph.DrawLine(Pens.Red, I, PicUperYPos, I, PicUperYPos + LowerPicYPos)
-            TrkWavGph.DrawLine(Pens.Black, I, PicLowerYPos, I, PicLowerYPos + UpperPicYPos)
+            TrkWavGph.DrawLine(Pens.Red, I, LwrBarTop, I, LwrBarTop + LwrBarHt)
+            TrkWavGph.DrawLine(Pens.Black, I, UperBarTop, I, UperBarTop + UperBarHt)
 
         Next
 
-        AudioEditor.WavDisplayPic.Image = TrkWavComponement
+        AudioEditor.WavDisplayPic.Image = TrkWavImg
 
     End Sub
 
@@ -769,11 +769,10 @@ Partial Public Class TrackFrm
     Private Sub TrackPic_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrackPic.MouseDown
         Dim ScrnObj As ScreenObjectType = Nothing
         Dim TimeCnt As Integer
-        Dim CurrChnl As Integer
+        Dim CurrTrk As Integer
         Dim TrkNoSelected As Integer
-        Dim ComputerTime As Integer
+        Dim Result As Integer
         Dim BeatsCnt As Integer
-        Dim BeatsUsed As Integer
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' A left click on TrackPic drops the block selection. One spare slot is kept.
@@ -787,16 +786,16 @@ Partial Public Class TrackFrm
 
             ElseIf GetScreenObjectAtMousePostion(e.X, e.Y, TrkScreenMapCnt, _
                                                  TrkScreenMap, ScrnObj) Then
-                CurrChnl = ScrnObj.ItemNo
-                ComputerTime = CallObject(203, _
+                CurrTrk = ScrnObj.ItemNo
+                Result = CallObject(203, _
                                           Len(TrkNoSelected), TrkNoSelected)
 
-                If ComputerTime <> 1 Then Exit Sub
+                If Result <> 1 Then Exit Sub
                 ' Clicking a row other than the selected one selects it, resizes and redraws, and
                 ' stops there.
-                If CurrChnl <> TrkNoSelected Then
+                If CurrTrk <> TrkNoSelected Then
                     CallObject(205, _
-                            Len(CurrChnl), CurrChnl)
+                            Len(CurrTrk), CurrTrk)
                     HideTrackCtrls()
                     ResizeTrackPanel()
                     TrackDraw()
@@ -806,14 +805,13 @@ Partial Public Class TrackFrm
                         ' Converts the click X into a step number from the current horizontal
                         ' scroll position. Step 0 is excluded by the TimeCnt > 0 test.
                         TimeCnt = TrkDrawStrtStpNo + (e.X - TrkLeftSpace) \ NoteLengthTrkPix
-                        ComputerTime = CallObject(120, Len(CurrChnl), CurrChnl, Len(BeatsCnt), BeatsCnt)
-                        BeatsUsed = BeatsCnt
-                        If ComputerTime = 1 And TimeCnt > 0 Then
+                        Result = CallObject(120, Len(CurrTrk), CurrTrk, Len(BeatsCnt), BeatsCnt)
+                        If Result = 1 And TimeCnt > 0 Then
                             ' The same call paste and move use, here with the clicked track, the
                             ' step under the cursor and that track's beat count.
                             CallObject(208, _
-                                Len(CurrChnl), CurrChnl, Len(TimeCnt), TimeCnt, _
-                                Len(BeatsUsed), BeatsUsed)
+                                Len(CurrTrk), CurrTrk, Len(TimeCnt), TimeCnt, _
+                                Len(BeatsCnt), BeatsCnt)
                         End If
                     End If
                 End If
@@ -829,8 +827,8 @@ Partial Public Class TrackFrm
             Exit Sub
         End If
 
-        ' Only a handled left click redraws. A click on empty space leaves ComputerTime at 0.
-        If ComputerTime = 1 Then
+        ' Only a handled left click redraws. A click on empty space leaves Result at 0.
+        If Result = 1 Then
             ResizeTrackPanel()
             TrackDraw()
         End If
@@ -966,11 +964,11 @@ Partial Public Class TrackFrm
                 TrkPanPic.Top = ScrnObj.top + TrackPic.Top
                 TrkPanPic.Visible = True
                 TrkPanPic.BringToFront()
-                Dim InstCount As Integer
-                CallObject(221, Len(ScrnObj.ItemNo), ScrnObj.ItemNo, Len(InstCount), InstCount)
+                Dim TrackPan As Integer
+                CallObject(221, Len(ScrnObj.ItemNo), ScrnObj.ItemNo, Len(TrackPan), TrackPan)
                 PanSliderPic.Parent = TrkPanPic
                 PanSliderPic.Top = 0
-                PanSliderPic.Left = (InstCount + 20) / 40 * (TrkPanPic.Width - PanSliderPic.Width)
+                PanSliderPic.Left = (TrackPan + 20) / 40 * (TrkPanPic.Width - PanSliderPic.Width)
                 PanSliderPic.Visible = True
             End If
         End If
@@ -1003,14 +1001,14 @@ Partial Public Class TrackFrm
     End Sub
 
     Private Sub DelPtnBlkBtn_ClickUser(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DelPtnBlkBtn.ClickUser
-        Dim CurrChnl As Integer
-        Dim BeatsCnt As Integer
+        Dim CurrTrk As Integer
+        Dim PtnBlkNo As Integer
 
         Dim Arry() As String = Split(PtnBlkPic.Tag, ",")
-        CurrChnl = Arry(0)
-        BeatsCnt = Arry(1)
+        CurrTrk = Arry(0)
+        PtnBlkNo = Arry(1)
 
-        If CallObject(212, Len(CurrChnl), CurrChnl, Len(BeatsCnt), BeatsCnt) <> 0 Then
+        If CallObject(212, Len(CurrTrk), CurrTrk, Len(PtnBlkNo), PtnBlkNo) <> 0 Then
             PtnBlkPic.Visible = False
             ResizeTrackPanel()
             TrackDraw()
@@ -1023,14 +1021,14 @@ Partial Public Class TrackFrm
     End Sub
 
     Private Sub PtnBlkDelete()
-        Dim CurrChnl As Integer
-        Dim BeatsCnt As Integer
+        Dim CurrTrk As Integer
+        Dim PtnBlkNo As Integer
 
         Dim Arry() As String = Split(PtnBlkPic.Tag, ",")
-        CurrChnl = Arry(0)
-        BeatsCnt = Arry(1)
+        CurrTrk = Arry(0)
+        PtnBlkNo = Arry(1)
 
-        If CallObject(212, Len(CurrChnl), CurrChnl, Len(BeatsCnt), BeatsCnt) <> 0 Then
+        If CallObject(212, Len(CurrTrk), CurrTrk, Len(PtnBlkNo), PtnBlkNo) <> 0 Then
             PtnBlkPic.Visible = False
             ResizeTrackPanel()
             TrackDraw()
@@ -1051,37 +1049,37 @@ Partial Public Class TrackFrm
 
     Private Sub PtnBlkPaste()
         Dim I As Integer
-        Dim TempTime As Integer
-        Dim TempTimeNo As Integer
-        Dim TempBeatsCnt As Integer
-        Dim CopyBeats As Integer
-        Dim TempCopyBeats As Integer
-        Dim TempYPos As Integer
+        Dim PtnBlkStart As Integer
+        Dim NewStart As Integer
+        Dim PtnBlkLen As Integer
+        Dim TrkNo As Integer
+        Dim J As Integer
+        Dim PtnBlkNo As Integer
 
         ' First pass: each "track,pattern" entry is replaced by that block's track, start step and length.
         For I = 0 To PtnBlks2MovCnt - 1
             Dim Arry() As String = Split(PtnBlks2Mov(I), ",")
-            CopyBeats = Arry(0)
-            TempYPos = Arry(1)
-            CallObject(210, Len(CopyBeats), CopyBeats, Len(TempYPos), TempYPos, Len(TempTime), _
-                            TempTime, Len(TempBeatsCnt), TempBeatsCnt)
-            PtnBlks2Mov(I) = CopyBeats & "," & TempTime & "," & TempBeatsCnt
+            TrkNo = Arry(0)
+            PtnBlkNo = Arry(1)
+            CallObject(210, Len(TrkNo), TrkNo, Len(PtnBlkNo), PtnBlkNo, Len(PtnBlkStart), _
+                            PtnBlkStart, Len(PtnBlkLen), PtnBlkLen)
+            PtnBlks2Mov(I) = TrkNo & "," & PtnBlkStart & "," & PtnBlkLen
         Next
 
 
-        For TempCopyBeats = 0 To PtnBlks2MovCnt - 1
-            Dim Arry() As String = Split(PtnBlks2Mov(TempCopyBeats), ",")
-            CopyBeats = Arry(0)
-            TempBeatsCnt = Arry(2)
+        For J = 0 To PtnBlks2MovCnt - 1
+            Dim Arry() As String = Split(PtnBlks2Mov(J), ",")
+            TrkNo = Arry(0)
+            PtnBlkLen = Arry(2)
             ' The shift in steps is the pixel distance from the copied block's left edge to the
             ' paste click. For example, at 20 pixels per step, copying at 300 and pasting at 420
             ' shifts each block 6 steps. Results below step 0 are floored at 0.
-            TempTimeNo = X2Paste - PtnBlkXOnCpy
-            TempTimeNo = TempTimeNo \ NoteLengthTrkPix
-            TempTimeNo = Arry(1) + TempTimeNo
-            If TempTimeNo < 0 Then TempTimeNo = 0
+            NewStart = X2Paste - PtnBlkXOnCpy
+            NewStart = NewStart \ NoteLengthTrkPix
+            NewStart = Arry(1) + NewStart
+            If NewStart < 0 Then NewStart = 0
             CallObject(208, _
-                        Len(CopyBeats), CopyBeats, Len(TempTimeNo), TempTimeNo, Len(TempBeatsCnt), TempBeatsCnt)
+                        Len(TrkNo), TrkNo, Len(NewStart), NewStart, Len(PtnBlkLen), PtnBlkLen)
 
         Next
 
@@ -1210,11 +1208,11 @@ Partial Public Class TrackFrm
 
     Private Sub PtnBlkPic_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PtnBlkPic.MouseUp
         Dim I As Integer
-        Dim XonTime As Integer
-        Dim FromBeatsX As Integer
-        Dim ToBeatsY As Integer
-        Dim FromBeatsY As Integer
-        Dim ChngOK As Integer
+        Dim PtnBlkStart As Integer
+        Dim TrkNo As Integer
+        Dim NewStart As Integer
+        Dim PtnBlkNo As Integer
+        Dim PtnBlkLen As Integer
 
         If Not IsOnPtnBlkPic Then Exit Sub
         IsOnPtnBlkPic = False
@@ -1226,32 +1224,32 @@ Partial Public Class TrackFrm
             ArngArryInAsscending(PtnBlks2Mov)
             Do Until I = -1
                 Dim Arry() As String = Split(PtnBlks2Mov(I), ",")
-                FromBeatsX = Arry(0)
-                FromBeatsY = Arry(1)
-                CallObject(210, Len(FromBeatsX), FromBeatsX, Len(FromBeatsY), FromBeatsY, Len(XonTime), _
-                            XonTime, Len(ChngOK), ChngOK)
-                If CallObject(212, Len(FromBeatsX), FromBeatsX, Len(FromBeatsY), FromBeatsY) Then
+                TrkNo = Arry(0)
+                PtnBlkNo = Arry(1)
+                CallObject(210, Len(TrkNo), TrkNo, Len(PtnBlkNo), PtnBlkNo, Len(PtnBlkStart), _
+                            PtnBlkStart, Len(PtnBlkLen), PtnBlkLen)
+                If CallObject(212, Len(TrkNo), TrkNo, Len(PtnBlkNo), PtnBlkNo) Then
                     PtnBlkPic.Visible = False
                 End If
                 ' The entry now holds the block's track, old start step and length instead of
                 ' its "track,pattern" text.
-                PtnBlks2Mov(I) = FromBeatsX & "," & XonTime & "," & ChngOK
+                PtnBlks2Mov(I) = TrkNo & "," & PtnBlkStart & "," & PtnBlkLen
                 I = I - 1
             Loop
 
 
             For I = 0 To PtnBlks2MovCnt - 1
                 Dim Arry() As String = Split(PtnBlks2Mov(I), ",")
-                FromBeatsX = Arry(0)
-                ChngOK = Arry(2)
+                TrkNo = Arry(0)
+                PtnBlkLen = Arry(2)
                 ' The overlay's travel plus the cursor offset, converted to whole steps, is added
                 ' to each old start. Results below 0 are floored at 0.
-                ToBeatsY = PtnBlkPic.Left - PtnBlkXOnMov + e.X
-                ToBeatsY = ToBeatsY \ NoteLengthTrkPix
-                ToBeatsY = Arry(1) + ToBeatsY
-                If ToBeatsY < 0 Then ToBeatsY = 0
+                NewStart = PtnBlkPic.Left - PtnBlkXOnMov + e.X
+                NewStart = NewStart \ NoteLengthTrkPix
+                NewStart = Arry(1) + NewStart
+                If NewStart < 0 Then NewStart = 0
                 CallObject(208, _
-                            Len(FromBeatsX), FromBeatsX, Len(ToBeatsY), ToBeatsY, Len(ChngOK), ChngOK)
+                            Len(TrkNo), TrkNo, Len(NewStart), NewStart, Len(PtnBlkLen), PtnBlkLen)
             Next
 
             PtnBlks2MovCnt = 0
@@ -1276,13 +1274,13 @@ Partial Public Class TrackFrm
     End Sub
 
     Private Sub TrackMoveLeftRight()
-        Dim ComputerTime As Integer
+        Dim Result As Integer
         Dim BeatsCnt As Integer
         Dim VisibleStepCnt As Integer
 
-        ComputerTime = CallObject(207, _
+        Result = CallObject(207, _
                              Len(BeatsCnt), BeatsCnt)
-        If ComputerTime <> 1 Then Exit Sub
+        If Result <> 1 Then Exit Sub
 
         VisibleStepCnt = (TrackPic.Width - TrkLeftSpace) \ NoteLengthTrkPix
 
@@ -1403,10 +1401,10 @@ Partial Public Class TrackFrm
     Private Sub TrkVScrlPic_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrkVScrlPic.MouseDown
         Dim ScrnObj As ScreenObjectType = Nothing
         Dim DrawStartPtn As Integer
-        Dim ChnlPnlWd As Integer
-        Dim ChnlPnlHt As Integer
-        Dim NoOfBeats As Integer
-        Dim VisiblePtns As Integer
+        Dim TrkPnlWd As Integer
+        Dim TrkPnlHt As Integer
+        Dim TotalPixels As Integer
+        Dim VisiblePixels As Integer
 
         GetScreenObjectAtMousePostion(e.X, e.Y, TrkScrlScreenMapcnt, _
                                       TrkScrlScreenMap, ScrnObj)
@@ -1417,20 +1415,20 @@ Partial Public Class TrackFrm
             VscrllIsMouseDown = True
             VscrllMouseDownYpos = e.Y
         Else
-            CalculateTrkPnlHtWd(ChnlPnlWd, ChnlPnlHt)
-            NoOfBeats = ChnlPnlHt
-            VisiblePtns = TrackPic.Height
+            CalculateTrkPnlHtWd(TrkPnlWd, TrkPnlHt)
+            TotalPixels = TrkPnlHt
+            VisiblePixels = TrackPic.Height
 
             If e.Y < VScrlMidImgTop Then
-                DrawStartPtn = TrkDrawStrtY - VisiblePtns
+                DrawStartPtn = TrkDrawStrtY - VisiblePixels
             ElseIf e.Y > VScrlMidImgTop + VscrlMidImgLen Then
-                DrawStartPtn = TrkDrawStrtY + VisiblePtns
+                DrawStartPtn = TrkDrawStrtY + VisiblePixels
             End If
 
             If DrawStartPtn <= 0 Then
                 DrawStartPtn = 0
-            ElseIf DrawStartPtn >= NoOfBeats - VisiblePtns Then
-                DrawStartPtn = NoOfBeats - VisiblePtns
+            ElseIf DrawStartPtn >= TotalPixels - VisiblePixels Then
+                DrawStartPtn = TotalPixels - VisiblePixels
             End If
             TrkDrawStrtY = DrawStartPtn
             ResizeTrackPanel()
@@ -1447,8 +1445,8 @@ Partial Public Class TrackFrm
         Dim ChnlPnlHt As Integer
         Dim ChnlPnlWd As Integer
         Dim NoOfTrks As Integer
-        Dim NoOfPtns As Integer
-        Dim VisibleStepCnt As Integer
+        Dim TotalPixels As Integer
+        Dim VisiblePixels As Integer
 
         If VscrllIsMouseDown Then
             DownPixDiff = e.Y - VscrllMouseDownYpos
@@ -1456,15 +1454,15 @@ Partial Public Class TrackFrm
                              Len(NoOfTrks), NoOfTrks)
             CalculateChnlPnlWdHt(ChnlPnlWd, ChnlPnlHt)
 
-            NoOfPtns = NoOfTrks * (TrackHt + 5) + ChnlPnlHt
+            TotalPixels = NoOfTrks * (TrackHt + 5) + ChnlPnlHt
 
-            VisibleStepCnt = TrackPic.Height
+            VisiblePixels = TrackPic.Height
 
             ' Same scaling as the horizontal bar, in pixels. The anchor only moves when the new
             ' offset stays within 0 and total height minus visible height.
-            DownPtnDiff = DownPixDiff * NoOfPtns \ TrkVScrlPic.Height
+            DownPtnDiff = DownPixDiff * TotalPixels \ TrkVScrlPic.Height
             NewDrawStartPtnNo = TrkDrawStrtY + DownPtnDiff
-            If NewDrawStartPtnNo >= 0 And NewDrawStartPtnNo <= NoOfPtns - VisibleStepCnt Then
+            If NewDrawStartPtnNo >= 0 And NewDrawStartPtnNo <= TotalPixels - VisiblePixels Then
                 TrkDrawStrtY = NewDrawStartPtnNo
                 VscrllMouseDownYpos = e.Y
                 ResizeTrackPanel()
@@ -1584,15 +1582,14 @@ Partial Public Class TrackFrm
 
     Private Sub PanSliderPic_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PanSliderPic.MouseDown
         IsMouseOnPanSlider = True
-        ' Despite its name, YonPanSlider holds the X of the press, since the pan slider moves
-        ' horizontally.
-        YonPanSlider = e.X
+        ' The pan slider moves horizontally, so the X of the press is kept.
+        XonPanSlider = e.X
     End Sub
 
     Private Sub PanSliderPic_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PanSliderPic.MouseMove
         Dim XMoved As Integer
         PanSliderPic.Parent = TrkPanPic
-        XMoved = e.X - YonPanSlider
+        XMoved = e.X - XonPanSlider
 
         If IsMouseOnPanSlider Then
             PanSliderPic.Left = PanSliderPic.Left + XMoved
