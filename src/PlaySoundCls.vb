@@ -27,24 +27,16 @@ Public Class PlaySoundCls
     ''' </summary>
     Public Function PlayMe(ByVal LoopMe As Boolean) As Boolean
 
-        Dim SoundId As Integer
-        Dim SoundChannels As Integer
-        Dim SoundFriq As Integer
-        Dim SoundBits As Integer
         Dim SoundSize As Integer
         Dim IsLoop As Integer
         Dim PlayNow As Integer
 
         ' Any earlier playback is stopped first, so the state is 0 before the new buffer opens.
         StopPlayLocal()
-        SoundId = LocHwnd
-        SoundChannels = PlayingFmtChannal
-        SoundFriq = PlayingFmtFriq
-        SoundBits = PlayingFmtBits
         ' Buffer bytes = samples x channels x bytes per sample, e.g. 1000 x 2 x (16 / 8) = 4000.
         SoundSize = PlayingWaveINos * PlayingFmtChannal * (PlayingFmtBits / 8)
 
-        PlayNow = OpenSoundBufferDx9(MyClassID, SoundId, SoundChannels, SoundFriq, SoundBits, SoundSize)
+        PlayNow = OpenSoundBufferDx9(MyClassID, LocHwnd, PlayingFmtChannal, PlayingFmtFriq, PlayingFmtBits, SoundSize)
 
         ' A nonzero handle means success; it replaces MyClassID, and all later native calls use
         ' it.

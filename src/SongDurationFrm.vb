@@ -2,13 +2,10 @@ Public Class SongDurationFrm
 
     Private Sub OkBtn_ClickUser(ByVal sender As Object, ByVal e As System.EventArgs) Handles OkBtn.ClickUser
         Dim SelDur As Single
-        Dim DurLen As Integer
 
         SelDur = Val(SelDurLst.SelectedItem)
         Me.Cursor = Cursors.WaitCursor
-        ' Len of a Single is its storage size, so DurLen is always 4.
-        DurLen = Len(SelDur)
-        CallObject(215, DurLen, SelDur)
+        CallObject(215, Len(SelDur), SelDur)
 
         TrkDrawStrtStpNo = 0
         TrackFrm.ResizeTrackPanel()
