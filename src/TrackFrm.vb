@@ -185,23 +185,21 @@ Partial Public Class TrackFrm
     Private Sub HScrlPicDraw()
         Dim ScrlBar As Bitmap
         Dim ScrlGrph As Graphics
-        Dim VisiblePtnBlks As Integer
-        Dim TotalPtnBlks As Integer
+        Dim VisibleSteps As Integer
+        Dim TotalSteps As Integer
         Dim VisibleAreaLen As Integer
         Dim TotalAreaLen As Integer
         Dim VscrlXpos As Integer
         Dim VscrlYpos As Integer
-        Dim PtnBlkCnt As Integer
 
         ScrlBar = New Bitmap(TrkHScrlPic.Width, TrkHScrlPic.Height)
         ScrlGrph = Graphics.FromImage(ScrlBar)
 
-        CallObject(207, Len(PtnBlkCnt), PtnBlkCnt)
-        TotalPtnBlks = PtnBlkCnt
-        TotalAreaLen = TotalPtnBlks * NoteLengthTrkPix
-        VisiblePtnBlks = (TrackPic.Width - TrkLeftSpace) \ NoteLengthTrkPix
-        VisibleAreaLen = VisiblePtnBlks * TrkHScrlPic.Width \ TotalPtnBlks
-        MidImgLft = TrkDrawStrtStpNo * TrkHScrlPic.Width \ TotalPtnBlks
+        CallObject(207, Len(TotalSteps), TotalSteps)
+        TotalAreaLen = TotalSteps * NoteLengthTrkPix
+        VisibleSteps = (TrackPic.Width - TrkLeftSpace) \ NoteLengthTrkPix
+        VisibleAreaLen = VisibleSteps * TrkHScrlPic.Width \ TotalSteps
+        MidImgLft = TrkDrawStrtStpNo * TrkHScrlPic.Width \ TotalSteps
 
 
         ScrlGrph.DrawImage(HscrollBgImg.Image, 0, 0, ScrlBar.Width, ScrlBar.Height)
