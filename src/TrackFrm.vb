@@ -1400,7 +1400,6 @@ Partial Public Class TrackFrm
         Dim ScrnObj As ScreenObjectType = Nothing
         Dim DrawStartPtn As Integer
         Dim TrkPnlWd As Integer
-        Dim TrkPnlHt As Integer
         Dim TotalPixels As Integer
         Dim VisiblePixels As Integer
 
@@ -1413,8 +1412,7 @@ Partial Public Class TrackFrm
             VscrllIsMouseDown = True
             VscrllMouseDownYpos = e.Y
         Else
-            CalculateTrkPnlHtWd(TrkPnlWd, TrkPnlHt)
-            TotalPixels = TrkPnlHt
+            CalculateTrkPnlHtWd(TrkPnlWd, TotalPixels)
             VisiblePixels = TrackPic.Height
 
             If e.Y < VScrlMidImgTop Then
